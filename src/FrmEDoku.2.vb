@@ -1,0 +1,4 @@
+Partial Public Class FrmEDoku
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmEDoku
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmEDokuEinheiten
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class FrmEDokuLage
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents flpFzgA0 As FlowLayoutPanel
+    Friend WithEvents lblFzgA0 As Label
+    Friend WithEvents pnlFzgA5 As Panel
+    Friend WithEvents lblFzgA5 As Label
+    Friend WithEvents flpFzgA5 As FlowLayoutPanel
+    Friend WithEvents pnlFzgA4 As Panel
+    Friend WithEvents lblFzgA4 As Label
+    Friend WithEvents flpFzgA4 As FlowLayoutPanel
+    Friend WithEvents pnlFzgA3 As Panel
+    Friend WithEvents lblFzgA3 As Label
+    Friend WithEvents flpFzgA3 As FlowLayoutPanel
+    Friend WithEvents pnlFzgA2 As Panel
+    Friend WithEvents lblFzgA2 As Label
+    Friend WithEvents flpFzgA2 As FlowLayoutPanel
+    Friend WithEvents pnlFzgA1 As Panel
+    Friend WithEvents lblFzgA1 As Label
+    Friend WithEvents flpFzgA1 As FlowLayoutPanel
+    Friend WithEvents lblStaerkeA0 As Label
+    Friend WithEvents lblStaerkeA1 As Label
+    Friend WithEvents lblStaerkeA5 As Label
+    Friend WithEvents lblStaerkeA4 As Label
+    Friend WithEvents lblStaerkeA3 As Label
+    Friend WithEvents lblStaerkeA2 As Label
+    Friend WithEvents picLogo As PictureBox
+    Friend WithEvents mnuFzgStatus As ContextMenuStrip
+    Friend WithEvents mniStatusSetzenLabel As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus1 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus2 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus3 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus4 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus6 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus7 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus8 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents mniStatusSetzenLabel2 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus1om As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus2om As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus3om As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus4om As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus6om As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus7om As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus8om As ToolStripMenuItem
+    Friend WithEvents mnuFzgAktion As ContextMenuStrip
+    Friend WithEvents mniFzgMeldungAn As ToolStripMenuItem
+    Friend WithEvents mniFzgMeldungVon As ToolStripMenuItem
+End Class

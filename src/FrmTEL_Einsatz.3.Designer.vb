@@ -1,0 +1,4 @@
+Partial Class FrmTEL_Einsatz
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class FrmTEL_Master
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tmrUpdate As Timer
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents mnuEinsatzAdd As ContextMenuStrip
+    Friend WithEvents mnuFzg As ContextMenuStrip
+    Friend WithEvents mnuFzgBearbeiten As ToolStripMenuItem
+    Friend WithEvents mnuFzgStatusMasterE As ToolStripMenuItem
+    Friend WithEvents mnuFzgDisponiert As ToolStripMenuItem
+    Friend WithEvents mnuFzgUebermittelt As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus11 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus12 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus3 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus4 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus7 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus8 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus1 As ToolStripMenuItem
+    Friend WithEvents mniFzgStatus2 As ToolStripMenuItem
+    Friend WithEvents mnuFzgStatus3 As ToolStripMenuItem
+    Friend WithEvents mnuFzgStatus4 As ToolStripMenuItem
+    Friend WithEvents mnuFzgStatus1 As ToolStripMenuItem
+    Friend WithEvents mnuFzgStatus2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents mnuFzgMeldungen As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents mnuFzgKarte As ToolStripMenuItem
+    Friend WithEvents mniFzgKarteLage As ToolStripMenuItem
+    Friend WithEvents mniFzgKarteGPS As ToolStripMenuItem
+    Friend WithEvents mnuEliste As ContextMenuStrip
+    Friend WithEvents mniEinsBearbeiten As ToolStripMenuItem
+    Friend WithEvents mnuEinsMeldungen As ToolStripMenuItem
+    Friend WithEvents mniEinsKarte As ToolStripMenuItem
+    Friend WithEvents mniEinsEntfernen As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents mniEinsAuftrDruck As ToolStripMenuItem
+    Friend WithEvents mniEinsAuftrag As ToolStripMenuItem
+    Friend WithEvents splTELMaster As SplitContainer
+    Friend WithEvents btnEinheiten As Button
+    Friend WithEvents btnEinsatzBearb As Button
+    Friend WithEvents btnMeldungEdit As Button
+    Friend WithEvents chkTelEinsatz As CheckBox
+    Friend WithEvents btnEinsatzEntf As Button
+    Friend WithEvents btnEinsatzHinzuf As Button
+    Friend WithEvents btnEinsatzAnlegen As Button
+    Friend WithEvents lvwEinheiten As ListView
+    Friend WithEvents cmbInfo As ComboBox
+    Friend WithEvents cmbStrasse As ComboBox
+End Class
