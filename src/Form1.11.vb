@@ -1,5 +1,4 @@
 Imports System.Device.Location
-Imports System.Device.Location.GeoPosition
 Imports System.Runtime.InteropServices
 Imports GMap.NET
 Imports System.Data.Odbc

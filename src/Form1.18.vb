@@ -1,9 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
-    Private Declare Function InternetDial Lib "Wininet.dll" (ByVal hwndParent As IntPtr, ByVal lpszConnectoid As String, ByVal dwFlags As Integer, ByRef lpdwConnection As Integer, ByVal dwReserved As Integer) As Integer
-    Private Declare Function InternetHangUp Lib "Wininet.dll" (ByVal lpdwConnection As Integer, ByVal dwReserved As Integer) As Integer
 
     Private Sub lblFzg1_Click(sender As Object, e As EventArgs) Handles lblFzg1.Click
         ' Ctrl-click makes this vehicle's FMS the own identifier. A plain click centres the map on

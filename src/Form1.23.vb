@@ -37,16 +37,9 @@ Partial Public Class Form1
     Public Delegate Sub PbRefreshDelegate()
     Public Delegate Sub ZoomInDelegate(T As Boolean)
 
-    Private Delegate Sub GetImageAsyncDelegate(tx As Integer, ty As Integer, zl As Integer, mapsrc As Integer,
-        X As Integer, Y As Integer, AlwaysDownload As Boolean)
-
-    Private Delegate Sub GetImageAsyncOVLDelegate(tx As Integer, ty As Integer, zl As Integer, mapsrc As Integer,
-        X As Integer, Y As Integer, OvlN As Integer, AlwaysDownload As Boolean)
-
     Private Delegate Sub GetElevAsyncDelegate(lat As Double, lon As Double, SEType As String)
 
-    Private Delegate Function LatLonFromTileDDelegate(TX As Integer, OffsetX As Integer, TY As Integer,
-        OffsetY As Integer) As PointD
+
 
     ' Delegate-Deklarationen
     Public Delegate Sub delClientConnected(ByVal IP As String, ByVal Port As Integer)

@@ -8,7 +8,6 @@ Partial Public Class FrmEDokuEinheiten
     Public Delegate Sub UpdateListViewDelegate()
     Public Delegate Sub UpdateListViewFMSDelegate()
     Public Delegate Sub AddEinheitFzgDelegate(F As FahrzeugClass)
-    Public Delegate Sub AddEinheitDelegate(F As String)
 
 
     Public Sub AddEinheitFzg(F As FahrzeugClass)

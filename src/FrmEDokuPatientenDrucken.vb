@@ -487,30 +487,4 @@ Public Class FrmEDokuPatientenDrucken
 
     End Sub
 
-    ''' <summary>
-    ''' Removes a leading "0: " to "6: " marker. Replace removes every occurrence of that marker in
-    ''' the text, not just the first. Example: "2: Nord" becomes "Nord". Other text is returned
-    ''' unchanged.
-    ''' </summary>
-    Private Function FixAbschnitte(ByVal sText As String) As String
-        Dim sNeu As String = ""
-        If sText.StartsWith("0: ") Then
-            sNeu = sText.Replace("0: ", "")
-        ElseIf sText.StartsWith("1: ") Then
-            sNeu = sText.Replace("1: ", "")
-        ElseIf sText.StartsWith("2: ") Then
-            sNeu = sText.Replace("2: ", "")
-        ElseIf sText.StartsWith("3: ") Then
-            sNeu = sText.Replace("3: ", "")
-        ElseIf sText.StartsWith("4: ") Then
-            sNeu = sText.Replace("4: ", "")
-        ElseIf sText.StartsWith("5: ") Then
-            sNeu = sText.Replace("5: ", "")
-        ElseIf sText.StartsWith("6: ") Then
-            sNeu = sText.Replace("6: ", "")
-        Else
-            sNeu = sText
-        End If
-        Return sNeu
-    End Function
 End Class

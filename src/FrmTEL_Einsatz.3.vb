@@ -106,66 +106,6 @@ Partial Public Class FrmTEL_Einsatz
 
     End Sub
 
-    ''' <summary>
-    ''' Gibt des Aktuellen Status für eine Einheit zurück über Einsatz und Rufamn Einheit
-    ''' </summary>
-    ''' <param name="Einsatz"></param>
-    ''' <param name="Rufname"></param>
-    ''' <returns></returns>
-    ''' <remarks></remarks>
-    Private Function StatusAktuell(ByVal Einsatz As EDokuClass, ByVal Rufname As String) As Integer
-        For i As Integer = LBound(Einsatz.Einheiten) To UBound(Einsatz.Einheiten)
-            If Einsatz.Einheiten(i) IsNot Nothing Then
-                If Einsatz.Einheiten(i).Trim <> "" Then
-
-                    Dim FahrzeugStr() As String = Einsatz.Einheiten(i).Split(Delimiter2)
-
-                    If UBound(FahrzeugStr) > 4 Then ' Kein Array bilden.
-                        If FahrzeugStr(0) = Rufname Then
-                            Return StatusAktuell(Einsatz.Einheiten(i))
-                        End If
-                    End If
-                End If
-            End If
-        Next
-        ' 0 means the call name is not in this incident. The string overload returns 10 for an
-        ' unreadable entry instead.
-        Return 0 'Nicht definiert   
-    End Function
-
-    ''' <summary>
-    ''' Gibt des Aktuellen Status für eine Einheit zurück über ED-String
-    ''' </summary>
-    ''' <param name="EDstr"></param>
-    ''' <returns></returns>
-    ''' <remarks>0 == Nichts</remarks>
-    Private Function StatusAktuell(ByVal EDstr As String) As Integer
-        Dim Ret As Integer = 10
-        Dim FahrzeugStr() As String = EDstr.Split(Delimiter2)
-
-        ' Fewer than 14 fields leaves the default 10. UpdateEinheiten treats that as above 8 and
-        ' files the unit in the available list.
-        If UBound(FahrzeugStr) > 12 Then ' Kein Array bilden.
-            'Status prüfen
-            Dim dtNow As Date = CDate("01.01.2000 00:00:00")
-            ' Fields 6 to 13 hold the transition times and the latest one decides the status.
-            ' Fields tested with >= win a tie against an earlier field, those tested with > lose
-            ' it: if fields 6 and 7 carry the same time the result is 4, but if field 8 equals
-            ' field 7 it stays 4.
-            If XDate(FahrzeugStr(6)) >= dtNow Then dtNow = XDate(FahrzeugStr(6)) : Ret = 3 'übergang zu status 3 (Ausgerückt) FMS 6
-            If XDate(FahrzeugStr(7)) >= dtNow Then dtNow = XDate(FahrzeugStr(7)) : Ret = 4 'übergang zu status 4 (Angekommen) FMS 6
-            If XDate(FahrzeugStr(8)) > dtNow Then dtNow = XDate(FahrzeugStr(8)) : Ret = 1 'übergang zu status 1 (Frei) FMS 5 1
-            If XDate(FahrzeugStr(9)) > dtNow Then dtNow = XDate(FahrzeugStr(9)) : Ret = 2 'übergang zu status 2 (Auftrag) FMS 5 0
-            If XDate(FahrzeugStr(10)) >= dtNow Then dtNow = XDate(FahrzeugStr(10)) : Ret = 7 'übergang zu status 7 (zum RTW) FMS 5
-            If XDate(FahrzeugStr(11)) >= dtNow Then dtNow = XDate(FahrzeugStr(11)) : Ret = 8 'übergang zu status 8 (am RTW) FMS 5
-            If XDate(FahrzeugStr(12)) > dtNow Then dtNow = XDate(FahrzeugStr(12)) : Ret = 11 'übergang zu status 11 () FMS ?
-            If XDate(FahrzeugStr(13)) > dtNow Then dtNow = XDate(FahrzeugStr(13)) : Ret = 12 'übergang zu status 12 () FMS ?
-            ' A >= test can match the baseline itself and set a status while dtNow stays at the
-            ' baseline. This resets such a result to 10, so only a time after the baseline counts.
-            If dtNow = CDate("01.01.2000 00:00:00") Then Ret = 10 'Neu Anm wird kein ED-Element
-        End If
-        Return Ret
-    End Function
 #End Region
 
 #Region "Sub-Funktonen allgemein"

@@ -279,10 +279,10 @@ Partial Public Class FrmTEL_Master
         Friend mask As Integer
         Friend fmt As Integer
         Friend cx As Integer
-        Friend iSubitem As Integer
-        Friend cchTextMax As Integer
-        Friend iImage As Integer
         Friend pszText As IntPtr
+        Friend cchTextMax As Integer
+        Friend iSubitem As Integer
+        Friend iImage As Integer
         Friend iOrder As Integer
     End Structure
 
@@ -301,6 +301,5 @@ Partial Public Class FrmTEL_Master
         Friend iIndent As Integer
     End Structure
 
-    Private Delegate Sub UpdateTELEinsatzlisteDelegate()
 
 End Class

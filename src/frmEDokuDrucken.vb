@@ -1674,31 +1674,6 @@ Public Class FrmEDokuDrucken
 
     End Sub
 
-    ''' <summary>
-    ''' Removes a leading "0: " to "6: " prefix. Replace removes every occurrence, so "2: A 2: B"
-    ''' becomes "A B".
-    ''' </summary>
-    Private Function FixAbschnitte(ByVal sText As String) As String
-
-        If sText.StartsWith("0: ") Then
-            FixAbschnitte = sText.Replace("0: ", "")
-        ElseIf sText.StartsWith("1: ") Then
-            FixAbschnitte = sText.Replace("1: ", "")
-        ElseIf sText.StartsWith("2: ") Then
-            FixAbschnitte = sText.Replace("2: ", "")
-        ElseIf sText.StartsWith("3: ") Then
-            FixAbschnitte = sText.Replace("3: ", "")
-        ElseIf sText.StartsWith("4: ") Then
-            FixAbschnitte = sText.Replace("4: ", "")
-        ElseIf sText.StartsWith("5: ") Then
-            FixAbschnitte = sText.Replace("5: ", "")
-        ElseIf sText.StartsWith("6: ") Then
-            FixAbschnitte = sText.Replace("6: ", "")
-        Else
-            FixAbschnitte = sText
-        End If
-
-    End Function
 
     Private Function GetMapImage(ByVal WbWidth As Integer, ByVal WbHeight As Integer) As Image
 

@@ -90,81 +90,8 @@ Partial Public Class FrmTEL_Master
     ''' </summary>
     Friend Const LVS_EX_SUBITEMIMAGES As Integer = &H2
 
-    ''' <summary>
-    ''' Typed UInteger so that calls bind to the UInteger SendMessage overloads. The header handle
-    ''' it returns is the target for HDM_SETIMAGELIST.
-    ''' </summary>
-    Friend Const LVM_GETHEADER As UInteger = &H1000 + 31
-    Friend Const HDM_SETIMAGELIST As UInteger = &H1200 + 8
-    Friend Const LVM_SETCOLUMN As UInteger = &H1000 + 26
-
     Friend Const LVCF_FMT As UInteger = &H1
     Friend Const LVCF_IMAGE As UInteger = &H10
-    ''' <summary>
-    ''' Goes in fmt together with a mask of LVCF_FMT Or LVCF_IMAGE (&amp;H11) so the column header
-    ''' shows iImage.
-    ''' </summary>
-    Friend Const LVCFMT_IMAGE As Integer = &H800
-
-    ''' <summary>
-    ''' Sequential layout with CharSet.Auto: field order and types must follow the native LVITEM
-    ''' structure, because SendMessage passes it by reference as a raw pointer.
-    ''' </summary>
-    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)>
-    Friend Structure LVITEM
-        Dim mask As Integer
-        Dim iItem As Integer
-        Dim iSubItem As Integer
-        Dim state As Integer
-        Dim stateMask As Integer
-        Dim pszText As String
-        Dim cchTextMax As Integer
-        Dim iImage As Integer
-        Dim lParam As IntPtr
-    End Structure
-
-    ''' <summary>
-    ''' Field order must follow the native LVCOLUMN structure. The mask tells the control which of
-    ''' these fields it reads.
-    ''' </summary>
-    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)>
-    Friend Structure LVCOLUMN
-        Dim mask As UInteger
-        Dim fmt As Integer
-        Dim cx As Integer
-        Dim pszText As String
-        Dim cchTextMax As Integer
-        Dim iSubItem As Integer
-        Dim iImage As Integer
-    End Structure
-
-    ''' <summary>
-    ''' The SendMessage overloads differ only in the types of msg and lParam. The argument types at
-    ''' the call site decide which one binds.
-    ''' </summary>
-    <DllImport("User32.dll", SetLastError:=True, CharSet:=CharSet.Auto)> _
-    Friend Shared Function SendMessage(ByVal hwnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByRef lParam As LVITEM) _
-        As Integer
-    End Function
-
-    <DllImport("User32.dll", SetLastError:=True, CharSet:=CharSet.Auto)> _
-    Friend Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Msg As UInteger, ByVal wParam As UInteger, ByVal lParam As UInteger) _
-        As IntPtr
-    End Function
-
-    <DllImport("User32.dll", SetLastError:=True, CharSet:=CharSet.Auto)> _
-    Friend Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Msg As UInteger, ByVal wParam As UInteger, ByVal lParam As IntPtr) _
-        As IntPtr
-    End Function
-
-    ''' <summary>
-    ''' ByRef passes a pointer to the structure, so values the control writes into it come back to
-    ''' the caller.
-    ''' </summary>
-    <DllImport("User32.dll", SetLastError:=True, CharSet:=CharSet.Auto)> _
-    Friend Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As UInteger, ByVal wParam As UInteger, ByRef lParam As LVCOLUMN) _
-     As IntPtr
-    End Function
 
     Private imglstPrio As New ImageList
     Private MouseKlickPosL As New Point(0, 0)
