@@ -92,7 +92,7 @@ Public Class EDokuClass
     ''' Returns the index of the first entry ending with T, or -1. The scan stops at the first empty
     ''' slot. Deleted entries still match because the "-" is only at the start.
     ''' </summary>
-    Public ReadOnly Property MeldungVorhanden(ByVal T As String) As Integer
+    Default Public ReadOnly Property Item(ByVal T As String) As Integer
         Get
             For i As Integer = 0 To UBound(Meldungen)
                 If Meldungen(i) Is Nothing OrElse Meldungen(i) = "" Then

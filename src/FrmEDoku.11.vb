@@ -306,7 +306,7 @@ Partial Public Class FrmEDoku
                 dat = DateTime.Parse(txtZeitEnde.Text, New System.Globalization.CultureInfo("de-DE"))
                 txtZeitEnde.Text = dat.ToString("dd.MM.yy HH:mm")
                 EDAkt.ZeitEnde = dat
-                SendeUpdate(17, )
+                SendeUpdate(17)
             Catch ex As Exception
                 txtZeitEnde.Text = EDAkt.ZeitEnde.ToString("dd.MM.yy HH:mm")
             End Try
@@ -318,7 +318,7 @@ Partial Public Class FrmEDoku
             txtZeitEnde.Text = ""
             If EDAkt.ZeitEnde > EDAkt.ZeitBeginn Then
                 EDAkt.ZeitEnde = "01.01.2000"
-                SendeUpdate(17, )
+                SendeUpdate(17)
             End If
         End If
         ' An end time later than the begin counts as set. EDKMPflicht is a bit set: 1 marks the

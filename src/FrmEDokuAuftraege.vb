@@ -382,98 +382,10 @@ Public Class FrmEDokuAuftraege
         End Try
     End Sub
 
-    Private Sub lvwEinheitenFrei_Click(sender As Object, e As EventArgs)
+    Private Sub lvwEinheitenAuftrag_Click(sender As Object, e As EventArgs) Handles lvwEinheitenAuftrag.Click, lvwEinheitenFrei.Click
         Try
-            If Me.lvwEinheitenFrei.SelectedItems.Count >= 1 And Me.btnOkay.BackColor = Color.FromKnownColor(KnownColor.Control) Then
-                Dim AuftrID As String = GetAuftrErledigt(lvwEinheitenFrei.SelectedItems.Item(0).Tag.ToString)
-                If AuftrID <> "" AndAlso AuftrColl.Contains(AuftrID) Then
-                    AuftragFelderAktiv(True)
-                    AuftragFelderLoeschen()
-                    AuftragSelected = AuftrID
-                    Dim Auftrag As New EDokuAuftragClass
-                    Auftrag = CType(AuftrColl.Item(AuftragSelected), EDokuAuftragClass)
-
-                    AuftragInBearb = Auftrag
-
-                    Me.txtAuftrag.Text = Auftrag.AuftrText
-                    Me.cmbAuftragSender.Text = Auftrag.AuftragGeber
-                    If Auftrag.AuftrZeitErfasst.Year > 2006 Then
-                        Me.txtZeitErfasst.Text = Auftrag.AuftrZeitErfasst.ToString("dd.MM.yy HH:mm")
-                    Else
-                        Me.txtZeitErfasst.Text = ""
-                    End If
-                    If Auftrag.AuftrZeitErteilt.Year > 2006 Then
-                        Me.txtZeitErteilt.Text = Auftrag.AuftrZeitErteilt.ToString("dd.MM.yy HH:mm")
-                    Else
-                        Me.txtZeitErteilt.Text = ""
-                    End If
-                    If Auftrag.AuftrZeitBeendet.Year > 2006 Then
-                        Me.txtZeitBeendet.Text = Auftrag.AuftrZeitBeendet.ToString("dd.MM.yy HH:mm")
-                    Else
-                        Me.txtZeitBeendet.Text = ""
-                    End If
-                    If Auftrag.AuftrZeitTermin.Year > 2006 Then
-                        Me.txtZeitTermin.Text = Auftrag.AuftrZeitTermin.ToString("dd.MM.yy HH:mm")
-                    Else
-                        Me.txtZeitTermin.Text = ""
-                    End If
-                    Me.cmbBefWeg.Text = Auftrag.AuftrBefoerdWeg
-                    Me.btnOkay.BackColor = Color.FromKnownColor(KnownColor.Control)
-
-                    'Setzen der CheckBox.
-                    Dim ZuordCode As String = ", " 'String für Vergleich
-                    'alle Elemente der CheckBox auslesen.
-                    For i As Integer = 0 To Me.clbAuftragEmpf.Items.Count - 1
-                        ZuordCode = ZuordCode & Me.clbAuftragEmpf.Items.Item(i).ToString.Trim & ", "
-                    Next
-                    If Auftrag.AuftrEinheiten.Contains(",") Then
-                        Dim temp() As String = Split(Auftrag.AuftrEinheiten, ",")
-                        For i As Integer = 0 To UBound(temp)
-                            If Not ZuordCode.Contains(", " & temp(i).Trim & ",") Then Me.clbAuftragEmpf.Items.Add(temp(i).Trim)
-                        Next
-                    Else
-                        If Not ZuordCode.Contains(", " & Auftrag.AuftrEinheiten.Trim & ",") And Auftrag.AuftrEinheiten.Trim <> "" Then
-                            Me.clbAuftragEmpf.Items.Add(Auftrag.AuftrEinheiten.Trim)
-                        End If
-                    End If
-
-                    Dim FzgCodes As String = ", " & Auftrag.AuftrEinheiten & ", "
-                    Dim FirstItem As Integer = -1
-                    For i As Integer = 0 To Me.clbAuftragEmpf.Items.Count - 1
-                        If FzgCodes.Contains(" " & Me.clbAuftragEmpf.Items.Item(i).ToString.Trim & ",") Then
-                            Me.clbAuftragEmpf.SetItemChecked(i, True)
-                            If FirstItem < 0 Then FirstItem = i
-                        End If
-                    Next
-                    If FirstItem >= 0 Then Me.clbAuftragEmpf.TopIndex = FirstItem
-
-                    Me.txtAlleMeldungen.Text = ""
-                    For i As Integer = LBound(EDAkt.Meldungen) To UBound(EDAkt.Meldungen)
-                        If EDAkt.Meldungen(i) IsNot Nothing AndAlso EDAkt.Meldungen(i).Trim <> "" Then
-                            Dim TempItms() As String = EDAkt.Meldungen(i).Split(Delimiter2)
-                            If TempItms(0).StartsWith("-") = False AndAlso UBound(TempItms) > 6 Then 'wenn null ungültig sonst gültig
-                                If TempItms(7) = Auftrag.AuftrID Then
-                                    Me.txtAlleMeldungen.Text &= "[" & TempItms(0) & "] " & TempItms(4) & "->" & TempItms(5) & ": " & TempItms(6) & vbCrLf
-                                End If
-                            End If
-                        End If
-                    Next
-
-                    Me.btnInfoNeuZuEmpf.Enabled = False
-                    Me.btnInfoNeuZuSender.Enabled = False
-
-                    UpdateListView()
-                End If
-            End If
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
-    Private Sub lvwEinheitenAuftrag_Click(sender As Object, e As EventArgs) Handles lvwEinheitenAuftrag.Click
-        Try
-            If Me.lvwEinheitenAuftrag.SelectedItems.Count = 1 And Me.btnOkay.BackColor = Color.FromKnownColor(KnownColor.Control) Then
-                Dim AuftrID As String = GetAuftrOffen(lvwEinheitenAuftrag.SelectedItems.Item(0).Tag.ToString)
+            If CType(sender, ListView).SelectedItems.Count >= 1 And Me.btnOkay.BackColor = Color.FromKnownColor(KnownColor.Control) Then
+                Dim AuftrID As String = If(sender Is lvwEinheitenFrei, GetAuftrErledigt(lvwEinheitenFrei.SelectedItems.Item(0).Tag.ToString), GetAuftrOffen(lvwEinheitenAuftrag.SelectedItems.Item(0).Tag.ToString))
                 If AuftrID <> "" AndAlso AuftrColl.Contains(AuftrID) Then
                     AuftragFelderAktiv(True)
                     AuftragFelderLoeschen()

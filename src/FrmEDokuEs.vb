@@ -237,7 +237,7 @@ Partial Public Class FrmEDoku
         End Try
     End Sub
 
-    Private Sub btnEinheiten_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEinheiten_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEinheiten.Click
         ' Holding Shift opens the personnel form instead of the units form.
         If My.Computer.Keyboard.ShiftKeyDown = False Then
             FrmEDokuEinheiten.Show()
@@ -262,7 +262,7 @@ Partial Public Class FrmEDoku
         End If
     End Sub
 
-    Private Sub btnEinhPers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEinhPers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEinhPers.Click
         FrmEDokuPersEinh.Show()
         If FrmEDokuPersEinh.WindowState = FormWindowState.Minimized Then
             FrmEDokuPersEinh.WindowState = My.Settings.FrmEDokuPersEinhWindow
@@ -273,7 +273,7 @@ Partial Public Class FrmEDoku
         FrmEDokuPersEinh.BringToFront()
     End Sub
 
-    Private Sub lvwMeldungen_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
+    Private Sub lvwMeldungen_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles lvwMeldungen.ColumnClick
         Dim new_sorting_column As ColumnHeader = lvwMeldungen.Columns(e.Column)
         Dim sort_order As SortOrder
         lvwMeldungen.BeginUpdate()
@@ -310,7 +310,7 @@ Partial Public Class FrmEDoku
         lvwMeldungen.EndUpdate()
     End Sub
 
-    Private Sub lvwMeldungen_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwMeldungen_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwMeldungen.DoubleClick
         ' With zero or several rows selected, nothing is copied.
         If lvwMeldungen.SelectedItems.Count <> 1 Then Exit Sub
         cmbMeldungTyp.Text = lvwMeldungen.SelectedItems(0).SubItems(1).Text
@@ -337,7 +337,7 @@ Partial Public Class FrmEDoku
         FrmEDokuMeldungEdit.txtMeldungText.Text = lvwMeldungen.SelectedItems(0).SubItems(5).Text
     End Sub
 
-    Private Sub btnZeitEndeNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnZeitEndeNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZeitEndeNow.Click
         Dim LErg As String
 
         ' The field shows minutes only, while ZeitEnde keeps the full current time.

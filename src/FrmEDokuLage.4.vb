@@ -8,7 +8,8 @@ Partial Public Class FrmEDokuLage
 
     Private Sub mniAbschnMeldungVon_Click(sender As Object, e As EventArgs) Handles _
         mniAbschnMeldungVon0.Click, mniAbschnMeldungVon1.Click, mniAbschnMeldungVon2.Click, _
-        mniAbschnMeldungVon3.Click, mniAbschnMeldungVon4.Click
+        mniAbschnMeldungVon3.Click, mniAbschnMeldungVon4.Click, mniAbschnMeldungAn0.Click, mniAbschnMeldungAn1.Click, _
+        mniAbschnMeldungAn2.Click, mniAbschnMeldungAn3.Click, mniAbschnMeldungAn4.Click
         Try
             Dim mnu As ToolStripItem = CType(sender, ToolStripMenuItem)
             Dim strSender As String = "EinsatzL"
@@ -39,25 +40,12 @@ Partial Public Class FrmEDokuLage
                     strSender = "AL-" & FixAbschnitte(AbschnSelected)
                     strEmpfaenger = "EinsatzL"
                 End If
-                ' Showing first lets the edit form's Load run before the fields are filled, so
-                ' Load cannot overwrite the values set below.
-                FrmEDokuMeldungEdit.Show()
-                FrmEDokuMeldungEdit.cmbMeldungSender.Text = strSender
-                FrmEDokuMeldungEdit.cmbMeldungEmpf.Text = strEmpfaenger
-                FrmEDokuMeldungEdit.cmbMeldungAbschnitt.Text = AbschnSelected
-                FrmEDokuMeldungEdit.cmbMeldungTyp.Text = mnu.Text.Trim
-                FrmEDokuMeldungEdit.txtMeldungText.Text = ""
-                FrmEDokuMeldungEdit.chkZeitAktuell.Checked = False
-                ' The time is stamped when the menu is clicked, for example 14:05:09, and the date
-                ' uses a two-digit year.
-                FrmEDokuMeldungEdit.txtZeit.Text = Now.ToString("HH:mm:ss")
-                FrmEDokuMeldungEdit.txtDatum.Text = Now.ToString("dd.MM.yy")
-                FrmEDokuMeldungEdit.BringToFront()
-                FrmEDokuMeldungEdit.txtMeldungText.Focus()
-                ' The text was just cleared, so this puts the caret at position 0, ready for
-                ' typing.
-                FrmEDokuMeldungEdit.txtMeldungText.SelectionStart = FrmEDokuMeldungEdit.txtMeldungText.Text.Length
-                FrmEDokuMeldungEdit.txtMeldungText.SelectionLength = 0
+                ' "Meldung AN" is the same message with sender and recipient swapped.
+                If mniAbschnMeldungAn.DropDownItems.Contains(mnu) Then
+                    MeldungEditZeigen(mnu.Text.Trim, strEmpfaenger, strSender, AbschnSelected)
+                Else
+                    MeldungEditZeigen(mnu.Text.Trim, strSender, strEmpfaenger, AbschnSelected)
+                End If
             End If
 
         Catch ex As Exception
@@ -65,7 +53,8 @@ Partial Public Class FrmEDokuLage
         End Try
     End Sub
 
-    Private Sub mniAbschnBearbeiten_Click(sender As Object, e As EventArgs) Handles mniAbschnBearbeiten.Click
+    Private Sub mniAbschnBearbeiten_Click(sender As Object, e As EventArgs) Handles mniAbschnBearbeiten.Click, _
+        lblFzgA0.MouseDoubleClick, lblFzgA1.MouseDoubleClick, lblFzgA2.MouseDoubleClick, lblFzgA3.MouseDoubleClick, lblFzgA4.MouseDoubleClick, lblFzgA5.MouseDoubleClick
         Try
             If Not AbschnSelected = "" Then
                 FrmEDokuAbschnitte.Show()
@@ -149,7 +138,7 @@ Partial Public Class FrmEDokuLage
         End If
     End Sub
 
-    Private Sub btnFilterMeldLage_Click(sender As Object, e As EventArgs)
+    Private Sub btnFilterMeldLage_Click(sender As Object, e As EventArgs) Handles btnFilterMeldLage.Click
         ' Each filter button toggles its flag, shows green while active and rebuilds the list.
         FilterMeldLage = Not FilterMeldLage
         If FilterMeldLage = True Then
@@ -160,7 +149,7 @@ Partial Public Class FrmEDokuLage
         MeldungenRefreshLage()
     End Sub
 
-    Private Sub btnFilterMeldLeitStAN_Click(sender As Object, e As EventArgs)
+    Private Sub btnFilterMeldLeitStAN_Click(sender As Object, e As EventArgs) Handles btnFilterMeldLeitStAN.Click
         FilterMeldLeitStAN = Not FilterMeldLeitStAN
         If FilterMeldLeitStAN = True Then
             btnFilterMeldLeitStAN.BackColor = Color.LightGreen
@@ -170,7 +159,7 @@ Partial Public Class FrmEDokuLage
         MeldungenRefreshLage()
     End Sub
 
-    Private Sub btnFilterMeldLeitStVON_Click(sender As Object, e As EventArgs)
+    Private Sub btnFilterMeldLeitStVON_Click(sender As Object, e As EventArgs) Handles btnFilterMeldLeitStVON.Click
         FilterMeldLeitStVON = Not FilterMeldLeitStVON
         If FilterMeldLeitStVON = True Then
             btnFilterMeldLeitStVON.BackColor = Color.LightGreen
@@ -180,7 +169,7 @@ Partial Public Class FrmEDokuLage
         MeldungenRefreshLage()
     End Sub
 
-    Private Sub txtFilter_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtFilter_TextChanged(sender As Object, e As EventArgs) Handles txtFilter.TextChanged
         ' This only marks the messages as changed; it does not refresh the list here.
         edChangedMeldungen = 1
     End Sub

@@ -102,7 +102,7 @@ Public Class FrmEDokuMeldungEdit
             Using f As Font = lCmb.Font
                 ' Example: a group height of 67 gives 67 - 29 = 38, and 38 / 1.51 gives about 25
                 ' pt.
-                lCmb.Font = New Font(f.FontFamily, tSize / 1.51, f.Style)
+                lCmb.Font = New Font(f.FontFamily, CSng(tSize / 1.51), f.Style)
             End Using
         End If
     End Sub
@@ -110,7 +110,7 @@ Public Class FrmEDokuMeldungEdit
     Private Sub ResizeText(ByVal tSize As Integer, ByRef lTxt As TextBox)
         If tSize > 5 Then
             Using f As Font = lTxt.Font
-                lTxt.Font = New Font(f.FontFamily, tSize / 1.51, f.Style)
+                lTxt.Font = New Font(f.FontFamily, CSng(tSize / 1.51), f.Style)
             End Using
         End If
     End Sub

@@ -154,7 +154,7 @@ Public Module ModGlobals
 
     Public Orte(0) As OrtClass
     Public OrteStr(0) As OrtStrClass
-    Public ObjektInfo(0) As ObjektInfoClass
+    Public ObjektInfo(999) As ObjektInfoClass
 
     Public ImageEigen As Bitmap, ImageZiel As Bitmap
     Public ImageObj(99) As Image
