@@ -38,6 +38,10 @@ Partial Public Class Form1
         LoadFMS("FMS.txt")
         LoadObjektInfo("ObjektInfo.txt")
         OrteLaden("Orte.txt")
+        ' Map-object images by IconID: Icons\Obj<n>.png where present, else the pin.
+        For i As Integer = 0 To UBound(ImageObj)
+            ImageObj(i) = If(File.Exists(IconDir & "Obj" & i & ".png"), Image.FromFile(IconDir & "Obj" & i & ".png"), My.Resources.Pin_rot)
+        Next
         FzgTagUpdate()
         ErstelleOverlayMenu()
         StartEinstellungenSetzen()

@@ -500,7 +500,7 @@ Public Module ModGlobals
     ''' <summary>Image of a tactical-symbol file (cached); a blank one if the file is missing.</summary>
     Public Function FzgTZBitmap(Datei As String) As Bitmap
         If Not FzgTZBitmapColl.ContainsKey(Datei) Then
-            Dim f As String = Path.Combine(IconDir, Datei)
+            Dim f As String = Datei
             FzgTZBitmapColl(Datei) = If(File.Exists(f), New Bitmap(Image.FromFile(f), 32, 32), New Bitmap(32, 32))
         End If
         Return FzgTZBitmapColl(Datei)
