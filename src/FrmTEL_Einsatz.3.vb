@@ -187,7 +187,7 @@ Partial Public Class FrmTEL_Einsatz
         End If
     End Sub
 
-    Private Sub lvwEinheitenDispo_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwEinheitenDispo.DragEnter
+    Private Sub lvwEinheitenDispo_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwEinheitenDispo.DragEnter, Me.DragEnter
         e.Effect = DragDropEffects.All
         If DragDropActive And (DragDropID >= 120 And DragDropID <= 122) Then
             Me.BringToFront()

@@ -35,54 +35,7 @@ Public Class FrmTEL_MDI
 
 
     Private Sub ShowNewForm(ByVal sender As Object, ByVal e As EventArgs) Handles NewToolStripMenuItem.Click, NewToolStripButton.Click, NewWindowToolStripMenuItem.Click
-        ' The ID has one-second resolution, so two sub-incidents created within the same second
-        ' with the same EigeneID get the same Tag and Name.
-        Dim UntereinsatzEindeutigeID As String = Now.ToString("yyyyMMddHHmmss") & EigeneID
-        ' The -1/-1 point means that no FrmTEL_Einsatz child has been found yet. 920 x 440 is the
-        ' size used when there is none to copy.
-        Dim untereinsFormLocation As New Point With {.X = -1, .Y = -1}
-        Dim untereinsFormSize As New Size With {.Width = 920, .Height = 440}
-        If Me.mniUntereinsPosGleich.Checked Then
-            For Each TELForm As Form In Me.MdiChildren
-                ' Form.ToString includes the full type name, so this matches every child of type
-                ' FrmTEL_Einsatz.
-                If TELForm.ToString.Contains("FrmTEL_Einsatz") Then
-                    ' Only the first FrmTEL_Einsatz found in MdiChildren is copied, and later
-                    ' matches are ignored.
-                    If untereinsFormLocation.X = -1 And untereinsFormLocation.Y = -1 Then
-                        untereinsFormLocation = TELForm.Location
-                        untereinsFormSize = TELForm.Size
-                    End If
-                End If
-            Next
-        End If
-        Dim TELEinsatzForm As New FrmTEL_Einsatz With {.MdiParent = Me, .Tag = UntereinsatzEindeutigeID, .Name = UntereinsatzEindeutigeID}
-        TELEinsatzForm.btnAbbrechen.Enabled = True
-        TELEinsatzForm.btnAbbrechen.Visible = True
-        TELEinsatzForm.btnAnlegen.Enabled = True
-        TELEinsatzForm.btnAnlegen.Visible = True
-        TELEinsatzForm.btnDruck.Visible = False
-        TELEinsatzForm.tabEinsatzbericht.Enabled = True
-        ' The new sub-incident form opens on the fourth tab.
-        TELEinsatzForm.tabEinsatzbericht.Tag = "A"
-        TELEinsatzForm.tabEinsatzbericht.SelectedIndex = 3
-        TELEinsatzForm.grpEinhDispo.Enabled = False
-        TELEinsatzForm.grpEinhEins.Enabled = False
-        TELEinsatzForm.grpLage.Visible = False
-        ' The group is also moved above the client area, so it stays out of sight if it is made
-        ' visible again.
-        TELEinsatzForm.grpLage.Top = -500
-        TELEinsatzForm.btnLageZeigen.Enabled = False
-        TELEinsatzForm.txtZeitBeginn.Text = Now.ToString("dd.MM.yy HH:mm")
-        TELEinsatzForm.Show()
-        ' Position and size are applied only after Show, because before Show the MDI start
-        ' position logic decides where the new child appears.
-        If Me.mniUntereinsPosGleich.Checked And Not untereinsFormLocation.X = -1 And Not untereinsFormLocation.Y = -1 Then
-            TELEinsatzForm.Location = untereinsFormLocation
-            TELEinsatzForm.Size = untereinsFormSize
-        End If
-        TELEinsatzForm.btnAbbrechen.Text = "Abbrechen"
-        TELEinsatzForm.BringToFront()
+        mnuMasterEinsatzNeu_Click(sender, e)
     End Sub
     Private Sub OpenFile(ByVal sender As Object, ByVal e As EventArgs) Handles OpenToolStripMenuItem.Click, OpenToolStripButton.Click
         Dim OpenFileDialog As New OpenFileDialog
@@ -180,7 +133,7 @@ Public Class FrmTEL_MDI
     End Sub
 
     ''' <summary>
-    ''' These are the same steps as ShowNewForm, so a change to one must be made in the other too.
+    ''' New sub-incident window; File/New and the toolbar (ShowNewForm) call this too.
     ''' </summary>
     Private Sub mnuMasterEinsatzNeu_Click(sender As Object, e As EventArgs) Handles mnuMasterEinsatzNeu.Click
         Dim UntereinsatzEindeutigeID As String = Now.ToString("yyyyMMddHHmmss") & EigeneID

@@ -71,12 +71,6 @@ Partial Public Class FrmTEL_Master
             Next
             lvwEListe.SmallImageList = imglstPrio
 
-            'Vollselektion erlauben
-            SendMessage(lvwEListe.Handle, &H1036, 2, 2)
-            ' The inner call returns the ListView's header control handle. The outer call gives
-            ' that header the same prio image list, so column headers can show the images too.
-            SendMessage(SendMessage(lvwEListe.Handle, LVM_GETHEADER, 0, 0), HDM_SETIMAGELIST, 0, imglstPrio.Handle)
-
             ' The combo lists are filled before UpdateMasterEinsatz sets their Text values.
             EinsatzStichworteLaden()
             OrteLaden()
@@ -172,6 +166,13 @@ Partial Public Class FrmTEL_Master
             edChangedTELeliste = 1
             UpdateTELEinsatzliste()
             edChangedTELeliste += 1
+
+            ' Last, as these Windows list-view messages fail where user32 is missing.
+            'Vollselektion erlauben
+            SendMessage(lvwEListe.Handle, &H1036UI, 2UI, 2UI)
+            ' The inner call returns the ListView's header control handle. The outer call gives
+            ' that header the same prio image list, so column headers can show the images too.
+            SendMessage(SendMessage(lvwEListe.Handle, LVM_GETHEADER, 0UI, 0UI), HDM_SETIMAGELIST, 0UI, imglstPrio.Handle)
         Catch ex As Exception
 
         End Try

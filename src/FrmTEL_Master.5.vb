@@ -362,7 +362,7 @@ Partial Public Class FrmTEL_Master
                             ' Each sub-incident is checked separately. The entry for the status
                             ' the unit already has there is checked and disabled, so the same
                             ' status cannot be set twice.
-                            StatusAkt = StatusAktuell(ED_One.EID, FzgName)
+                            StatusAkt = StatusAktuell(ED_One, FzgName)
                             If StatusAkt = 11 Then
                                 tsmiDisponiert.Checked = True
                                 tsmiDisponiert.Enabled = False

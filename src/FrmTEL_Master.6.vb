@@ -232,7 +232,7 @@ Partial Public Class FrmTEL_Master
                 End If
                 ' The frame always assumes the 800×620 ratio that was requested, so it matches the
                 ' image only when the service returns that size.
-                g.DrawRectangle(p1, MargO + RI + pWBrea * 0.6, MargLI, pWBrea * 0.4 - 1 * RI, (pWBrea * 0.4 - 1 * RI) * 620 / 800 - 2)
+                g.DrawRectangle(p1, MargO + RI + pWBrea * 0.6F, MargLI, pWBrea * 0.4F - 1 * RI, (pWBrea * 0.4F - 1 * RI) * 620 / 800 - 2)
 
                 ' Watermark for licence names marked as demo or test, drawn diagonally by the -45°
                 ' rotation. ResetTransform must follow so the later text stays upright.
@@ -257,7 +257,7 @@ Partial Public Class FrmTEL_Master
                 Else
                     g.DrawString(E.Text, FontFit(g, E.Text, New SizeF(pWBrea * 0.6, 12), 18, FontStyle.Regular), Brushes.Black, New RectangleF(MargO, MargLI + 24, pWBrea * 0.6, 32), sf1)
                 End If
-                g.DrawLine(p1, MargO, MargLI + 35.5, MargO + pWBrea * 0.58, MargLI + 35.5)
+                g.DrawLine(p1, MargO, MargLI + 35.5F, MargO + pWBrea * 0.58F, MargLI + 35.5F)
 
                 Temp1 = ("Kostenpfl.: JA / NEIN")
                 g.DrawString(Temp1, f4_5, Brushes.Black, New RectangleF(MargO, MargLI + 38, pWBrea * 0.6, 32), sf2)
@@ -273,10 +273,10 @@ Partial Public Class FrmTEL_Master
                 g.DrawString(Temp1, f4_5, Brushes.Black, New RectangleF((MargO + 1.5), MargLI + 60, pWBrea * 0.5, 32), sf2)
                 ' The box is 74% wide (138.4 mm), ending before the units box, which starts at
                 ' 76%.
-                g.DrawRectangle(p1, MargO, MargLI + 58, pWBrea * 0.74, 14)
+                g.DrawRectangle(p1, MargO, MargLI + 58, pWBrea * 0.74F, 14)
                 Temp1 = ("Maßnahmen:")
                 g.DrawString(Temp1, f4_5, Brushes.Black, New RectangleF((MargO + 1.5), MargLI + 75, pWBrea * 0.5, 32), sf2)
-                g.DrawRectangle(p1, MargO, MargLI + 74, pWBrea * 0.74, 14)
+                g.DrawRectangle(p1, MargO, MargLI + 74, pWBrea * 0.74F, 14)
 
                 Temp1 = "Einheiten"
                 ' Under a -90° rotation a rotated point (x, y) lands on the page at (y, -x), so
@@ -304,7 +304,7 @@ Partial Public Class FrmTEL_Master
                 ' first.
                 If (Temp1.StartsWith(vbCrLf)) Then Temp1 = Temp1.Substring(2).Trim
                 g.DrawString(Temp1, FontFit(g, Temp1, New SizeF(pWBrea * 0.22, 28), 22, FontStyle.Regular), Brushes.Black, New RectangleF(MargO + pWBrea * 0.76 + RI, MargLI + 59, pWBrea * 0.235, 29), sf2)
-                g.DrawRectangle(p1, MargO + pWBrea * 0.76, MargLI + 58, pWBrea * 0.24, 30)
+                g.DrawRectangle(p1, MargO + pWBrea * 0.76F, MargLI + 58, pWBrea * 0.24F, 30)
 
                 Temp1 = "Name und Anschrift von"
                 g.DrawString(Temp1, f6, Brushes.Black, New RectangleF((MargO + 1.5), MargLI + 91.2, pWBrea * 0.5, 32), sf2)
@@ -312,9 +312,9 @@ Partial Public Class FrmTEL_Master
                 g.DrawString(Temp1, f7, Brushes.Black, New RectangleF((MargO + 1.5), MargLI + 96, pWBrea * 0.5, 32), sf2)
                 ' The three 3 mm tick boxes sit in the leading spaces of each word in the label
                 ' above.
-                g.DrawRectangle(p1, MargO + 1.5, MargLI + 96, 3, 3)
-                g.DrawRectangle(p1, MargO + 1.5 + 22.2, MargLI + 96, 3, 3)
-                g.DrawRectangle(p1, MargO + 1.5 + 41.5, MargLI + 96, 3, 3)
+                g.DrawRectangle(p1, MargO + 1.5F, MargLI + 96, 3, 3)
+                g.DrawRectangle(p1, MargO + 1.5F + 22.2F, MargLI + 96, 3, 3)
+                g.DrawRectangle(p1, MargO + 1.5F + 41.5F, MargLI + 96, 3, 3)
 
                 g.DrawRectangle(p1, MargO, MargLI + 90, pWBrea, 10)
 
@@ -330,7 +330,7 @@ Partial Public Class FrmTEL_Master
                 ' the column headers.
                 Temp1 = Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1
                 g.DrawString(Temp1, f4, Brushes.LightGray, New RectangleF((MargO + 1.5), MargLI + 103.5, pWBrea * 0.6, 70), sf2)
-                g.DrawRectangle(p1, MargO, MargLI + 102, pWBrea * 0.56, 66)
+                g.DrawRectangle(p1, MargO, MargLI + 102, pWBrea * 0.56F, 66)
 
                 Temp1 = "Material/Gerät"
                 g.DrawString(Temp1, f6_5, Brushes.Black, New RectangleF((MargO) + pWBrea * 0.6, MargLI + 103.5, pWBrea * 0.4, 32), sf2)
@@ -339,7 +339,7 @@ Partial Public Class FrmTEL_Master
                 Temp1 = vbCrLf + "______________     _____"
                 Temp1 = Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1 & Temp1
                 g.DrawString(Temp1, f4, Brushes.LightGray, New RectangleF((MargO) + pWBrea * 0.6, MargLI + 103.5, pWBrea * 0.4, 70), sf2)
-                g.DrawRectangle(p1, MargO + pWBrea * 0.58, MargLI + 102, pWBrea * 0.42, 66)
+                g.DrawRectangle(p1, MargO + pWBrea * 0.58F, MargLI + 102, pWBrea * 0.42F, 66)
 
                 Temp1 = "Zeit"
                 g.DrawString(Temp1, f6_5, Brushes.Black, New RectangleF((MargO + 1.5) + 6, MargLI + 171.5, pWBrea * 0.8, 32), sf2)
@@ -353,7 +353,7 @@ Partial Public Class FrmTEL_Master
                 g.DrawString(Temp1, f3, Brushes.LightGray, New RectangleF((MargO + 1.5), MargLI + 171.5, pWBrea * 0.96, 100), sf2)
                 ' The top edge is at 100 × 1.7 = 170 mm below the margin, just above the headers
                 ' at 171.5 mm.
-                g.DrawRectangle(p1, MargO, MargLI + 100 * 1.7, pWBrea * 1, 100)
+                g.DrawRectangle(p1, MargO, MargLI + 100 * 1.7F, pWBrea * 1, 100)
 
             End If
         Catch ex As Exception

@@ -162,7 +162,7 @@ Partial Public Class FrmTEL_Master
 
     End Sub
 
-    Private Sub mnuFzgMeldungen_DoubleClick(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuFzgMeldungen.DoubleClick
+    Private Sub mnuFzgMeldungen_DoubleClick(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuFzgMeldungen.DoubleClick, btnMeldungEdit.Click
         If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal
         FrmTEL_Meldung.cmbEinsatz.SelectedItem = "TEL-Einsatz"
         FrmTEL_Meldung.txtZeit.Text = DateAndTime.Now.ToString("HH:mm:ss")

@@ -746,25 +746,29 @@ Public Module ModGlobals
     Private Sub SetzeEinhStatusIn(E As EDokuClass, Funkruf As String, Status As Integer, Zeit As Date)
         ' Time fields 6 to 13 of a unit record by status (see StatusAktuell); 99 removes the unit.
         Dim feld As Integer = Array.IndexOf(New Integer() {3, 4, 1, 2, 7, 8, 11, 12}, Status)
+        If feld < 0 And Status <> 99 Then Exit Sub
         If Zeit = Nothing Then Zeit = Now
-        For i As Integer = LBound(E.Einheiten) To UBound(E.Einheiten)
-            If E.Einheiten(i) IsNot Nothing AndAlso GetElem(E.Einheiten(i), 0, Delimiter2) = Funkruf Then
-                Dim t() As String = E.Einheiten(i).Split(Delimiter2)
-                If UBound(t) < 13 Then ReDim Preserve t(13)
-                If feld >= 0 Then t(6 + feld) = XDate(Zeit)
-                Dim rec As String = String.Join(Delimiter2, t), Aktion As String = If(Status = 99, "-", "+")
-                If feld < 0 And Status <> 99 Then Exit Sub
-                If E Is EDAkt Then
-                    FrmEDoku.EinheitenUpdate(rec, True, Aktion)
-                Else
-                    FrmEDoku.EinheitenUpdateOther(rec, E, Aktion)
-                    FrmEDoku.SendeUpdate(E.EID, 42, rec, Aktion, "")
-                End If
-                edChangedTELfzg = 1
-                Exit Sub
-            End If
-        Next
+        ' A unit not yet in the incident joins it with its record from the open incident, or a new one.
+        Dim rec As String = EinheitRecord(E, Funkruf)
+        If rec Is Nothing Then rec = EinheitRecord(EDAkt, Funkruf)
+        If rec Is Nothing Then rec = New EDokuFahrzeugClass With {.Name = Funkruf, .FMS = FzgKennungAusFunkrufName(Funkruf)}.ToString
+        Dim t() As String = rec.Split(Delimiter2)
+        If UBound(t) < 13 Then ReDim Preserve t(13)
+        If feld >= 0 Then t(6 + feld) = XDate(Zeit)
+        rec = String.Join(Delimiter2, t)
+        Dim Aktion As String = If(Status = 99, "-", "+")
+        If E Is EDAkt Then
+            FrmEDoku.EinheitenUpdate(rec, True, Aktion)
+        Else
+            FrmEDoku.EinheitenUpdateOther(rec, E, Aktion)
+            FrmEDoku.SendeUpdate(E.EID, 42, rec, Aktion, "")
+        End If
+        edChangedTELfzg = 1
     End Sub
+
+    Private Function EinheitRecord(E As EDokuClass, Funkruf As String) As String
+        Return E.Einheiten.FirstOrDefault(Function(x) x IsNot Nothing AndAlso GetElem(x, 0, Delimiter2) = Funkruf)
+    End Function
 #End Region
 
 End Module
