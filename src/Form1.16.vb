@@ -183,7 +183,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub btnMapTypeH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMapTypeH.Click
+    Private Sub btnMapTypeH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMapTypeH.Click, mniMapSource1.Click
         MapTypeStr = "h"
         MapSourceNum = 1
         ZoomMin = MapSource(MapSourceNum).ZoomMin
@@ -215,7 +215,7 @@ Partial Public Class Form1
         PbRefresh()
     End Sub
 
-    Private Sub btnMapTypeR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMapTypeR.Click
+    Private Sub btnMapTypeR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMapTypeR.Click, mniMapSource2.Click
         MapTypeStr = "r"
         ' Same steps as btnMapTypeH_Click, for source 2.
         MapSourceNum = 2

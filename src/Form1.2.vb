@@ -48,7 +48,7 @@ Partial Public Class Form1
    Private UpdateOnExit As Boolean = False
    Private LastMousePosition As New Point(0, 0)
 
-   Private RouteColl As New Collection
+   Friend RouteColl As New Collection
 
    Private TrackList(5) As List(Of PosClass)
    Private TrackPen(5) As Pen
@@ -194,8 +194,8 @@ Partial Public Class Form1
                      ' An entry with Idx above 0 replaces the one with the same Position.
                      ' Otherwise it is always appended, so such entries can repeat.
                      If TCdevLocal.Idx > 0 Then
-                        If TCdev.Exists(Function(x) x.Position = TCdevLocal.Idx) Then
-                           TCdev(TCdev.FindIndex(Function(x) x.Position = TCdevLocal.Idx)) = TCdevLocal
+                        If TCdev.Exists(Function(x) x.Idx = TCdevLocal.Idx) Then
+                           TCdev(TCdev.FindIndex(Function(x) x.Idx = TCdevLocal.Idx)) = TCdevLocal
                         Else
                            TCdev.Add(TCdevLocal)
                         End If

@@ -186,11 +186,11 @@ Partial Public Class Form1
                                     Windtext = " aus " & WetterAktuell.WindDirName & " (" & WetterAktuell.WindDir.ToString & "°)"
                                 End If
                                 Dim ListNr = EListeNr(EDAkt.EID)
-                                If Not IsNothing(EListe.Item(ListNr)) Then
+                                If Not IsNothing(EListe(ListNr)) Then
                                     ' The incident text is replaced only when the list entry has
                                     ' Berechtigung 2. Otherwise the weather is shown on the map
                                     ' only.
-                                    If EListe.Item(ListNr).Berechtigung = 2 Then
+                                    If EListe(ListNr).Berechtigung = 2 Then
                                         ' The numbers use the current culture, so under a German
                                         ' locale 12.5 appears as "12,5°C". A negative WindDir
                                         ' leaves Windtext empty, so the direction is omitted.

@@ -3,14 +3,8 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Start of the map window: configuration, data files, map grid, devices and timers, in the
-    ''' order the set-up routines read and write each other's state.
-    ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
-        StartTime = Now
-        KonfigurationLaden()
-
+    ''' <summary>Creates the map state before the designer's first events use it.</summary>
+    Public Sub New()
         MapColl = New Collection : IconColl = New Collection : LColl = New Collection
         DnldInProgress = New Collection : ObjColl = New Collection : eObjColl = New Collection
         eLColl = New Collection : ToDrawColl = New Collection : LabelColl = New Collection
@@ -29,8 +23,19 @@ Partial Public Class Form1
         ReDim ShowLabelEbene(6)
         TileMax = New Point(8, 8)
         ReDim Tile(TileMax.X, TileMax.Y), Pic(TileMax.X, TileMax.Y), Ovl(2, TileMax.X, TileMax.Y)
-        PictureBox1.Size = New Size((TileMax.X + 1) * 256, (TileMax.Y + 1) * 256)
 
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Start of the map window: configuration, data files, map grid, devices and timers, in the
+    ''' order the set-up routines read and write each other's state.
+    ''' </summary>
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+        StartTime = Now
+        KonfigurationLaden()
+
+        PictureBox1.Size = New Size((TileMax.X + 1) * 256, (TileMax.Y + 1) * 256)
         ImageDir = My.Computer.FileSystem.CurrentDirectory & "\Cache\"
         CheckImageDirs()
         SettingsLoad()
@@ -42,6 +47,7 @@ Partial Public Class Form1
         For i As Integer = 0 To UBound(ImageObj)
             ImageObj(i) = If(File.Exists(IconDir & "Obj" & i & ".png"), Image.FromFile(IconDir & "Obj" & i & ".png"), My.Resources.Pin_rot)
         Next
+        LoadObjekte()
         FzgTagUpdate()
         ErstelleOverlayMenu()
         StartEinstellungenSetzen()

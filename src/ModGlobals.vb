@@ -10,6 +10,7 @@ Imports System.Text
 ''' configuration file by KonfigurationLaden (one Key=Value per line, key = variable name).
 ''' </summary>
 Public Module ModGlobals
+    Private Zufall As New Random
 
 #Region "Konstanten und Aufzählungen"
     ''' <summary>Separates the fields of a protocol line.</summary>
@@ -243,9 +244,9 @@ Public Module ModGlobals
                     ReDim Preserve OverlaySource(UBound(OverlaySource) + 1)
                     OverlaySource(UBound(OverlaySource)) = MapSourceClass.MapSourceFromText(v)
                 Case Else
-                    If k.ToLower.StartsWith("mapsource") And IsNumber(k.Substring(9)) Then
+                    If k.ToLower.StartsWith("mapsource") AndAlso IsNumber(k.Substring(9)) Then
                         MapSource(CInt(k.Substring(9))) = MapSourceClass.MapSourceFromText(v)
-                    ElseIf k.ToLower.StartsWith("edvorgabenabschnitt") And IsNumber(k.Substring(19)) Then
+                    ElseIf k.ToLower.StartsWith("edvorgabenabschnitt") AndAlso IsNumber(k.Substring(19)) Then
                         EDVorgabenAbschnitt(CInt(k.Substring(19))) = v.Replace("|"c, Delimiter2)
                     Else
                         Dim f As FieldInfo = GetType(ModGlobals).GetField(k, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
@@ -359,8 +360,6 @@ Public Module ModGlobals
         Next
         Return sb.ToString
     End Function
-
-    Private Zufall As New Random
 
     Public Function ZufallText(n As Integer) As String
         Const z As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
