@@ -246,7 +246,9 @@ Public Class FrmNeuerEinsatz
 
     Private Sub FrmNeuerEinsatz_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         EinsatzStichworteLaden()
-
+        For Each o As OrtClass In Orte
+            If o IsNot Nothing AndAlso Not cmbOrt.Items.Contains(o.Ort) Then cmbOrt.Items.Add(o.Ort)
+        Next
 
         Me.TopMost = Not Me.TopMost
     End Sub
