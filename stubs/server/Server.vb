@@ -41,7 +41,7 @@ Module Hauptprogramm
    Sub Main(args() As String)
       Dim AAFPort As Integer = 12000
       Dim EDPort As Integer = 12001
-      Dim BenutzerDatei As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "benutzer.txt")
+      Dim BenutzerDatei As String = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "benutzer.txt")
       Dim FZ As New List(Of String)
       For i As Integer = 0 To args.Length - 2
          Select Case args(i)

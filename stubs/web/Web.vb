@@ -48,7 +48,7 @@ Module Web
             If args(i) = "--port" Then port = CInt(args(i + 1))
             If args(i) = "--cert" Then Zertifikat = New System.Security.Cryptography.X509Certificates.X509Certificate2(args(i + 1), "")
         Next
-        Dim dir = AppDomain.CurrentDomain.BaseDirectory
+        Dim dir = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         For Each z In File.ReadAllLines(Path.Combine(dir, "orte.txt"))
             If z.StartsWith("#") OrElse z.Trim = "" Then Continue For
             Dim f = z.Split(";"c)
