@@ -186,7 +186,7 @@ Partial Public Class FrmEDoku
                     ' A message is keyed by date, sender id and text, joined with Delimiter2. It
                     ' is added only when Meldungen returns a negative value for that key. The
                     ' message timestamp is updated for both add and delete.
-                    If EDTemp.Meldungen((ReceivedData(1) & Delimiter2 & ReceivedData(2) & Delimiter2 & ReceivedData(5))) < 0 Then
+                    If EDTemp((ReceivedData(1) & Delimiter2 & ReceivedData(2) & Delimiter2 & ReceivedData(5))) < 0 Then
                         Dim arr() As String = ReceivedData(5).Split(Delimiter2)
                         EDTemp.MeldungNeu = ReceivedData(1) & Delimiter2 & ReceivedData(2) & Delimiter2 & ReceivedData(5)
                     End If

@@ -37,12 +37,15 @@ Public Class TELTests
         w.WriteLine(Encrypt(Delimiter & Delimiter & "X" & Delimiter & "4" & Delimiter & "+" & Delimiter & "test" & Delimiter2 & "test", ""))
         Dim t As New Thread(Sub()
                                 Dim r As New IO.StreamReader(s, Text.Encoding.Default)
-                                Do
-                                    Dim z As String = Decrypt(r.ReadLine, "")
-                                    SyncLock Gesehen
-                                        Gesehen.Add(z)
-                                    End SyncLock
-                                Loop
+                                Try
+                                    Do
+                                        Dim z As String = Decrypt(r.ReadLine, "")
+                                        SyncLock Gesehen
+                                            Gesehen.Add(z)
+                                        End SyncLock
+                                    Loop
+                                Catch ex As Exception
+                                End Try
                             End Sub) With {.IsBackground = True}
         t.Start()
     End Sub
