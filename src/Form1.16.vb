@@ -216,6 +216,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnMapTypeR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMapTypeR.Click, mniMapSource2.Click
+        If MapSource(2) Is Nothing Then Exit Sub
         MapTypeStr = "r"
         ' Same steps as btnMapTypeH_Click, for source 2.
         MapSourceNum = 2

@@ -29,6 +29,12 @@ Public Module Programm
         Return r
     End Function
 
+    ''' <summary>Starts a on the UI thread without waiting, e.g. a modal dialog the test then works in.</summary>
+    Public Sub UiOhneWarten(a As Action)
+        If Fenster Is Nothing Then UiStarten()
+        Fenster.BeginInvoke(a)
+    End Sub
+
     ''' <summary>Waits until the condition, checked on the UI thread, holds.</summary>
     Public Function Warte(Bedingung As Func(Of Boolean), Optional Sekunden As Integer = 15) As Boolean
         Dim ende As Date = Now.AddSeconds(Sekunden)
