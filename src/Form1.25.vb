@@ -41,6 +41,12 @@ Partial Public Class Form1
         SettingsLoad()
         LoadFahrzeuge("Fahrzeuge.txt")
         LoadFMS("FMS.txt")
+        ' The vehicle file names the overview pages (lines S1..S5).
+        Dim seiten() As ToolStripMenuItem = {mniFzgUebersicht1, mniFzgUebersicht2, mniFzgUebersicht3, mniFzgUebersicht4, mniFzgUebersicht5}
+        Dim namen() As String = {NameFzgUebersicht1, NameFzgUebersicht2, NameFzgUebersicht3, NameFzgUebersicht4, NameFzgUebersicht5}
+        For i As Integer = 0 To 4
+            If namen(i) <> "" Then seiten(i).Text = namen(i)
+        Next
         LoadObjektInfo("ObjektInfo.txt")
         OrteLaden("Orte.txt")
         ' Map-object images by IconID: Icons\Obj<n>.png where present, else the pin.
@@ -95,7 +101,7 @@ Partial Public Class Form1
         Orte = o.ToArray : OrteStr = s.ToArray
     End Sub
 
-    ''' <summary>Escape stops a tile download and ends measuring or drawing; + and - zoom.</summary>
+    ''' <summary>Escape stops a tile download and ends measuring or drawing; + and - zoom; Ctrl+G loads GPX tracks.</summary>
     Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Escape
@@ -108,6 +114,9 @@ Partial Public Class Form1
                 If btnZoomP.Enabled Then ZoomIn()
             Case Keys.Subtract, Keys.OemMinus
                 If btnZoomM.Enabled Then ZoomOut()
+            Case Keys.G
+                ' Ctrl+G loads the GPX tracks of the GPS folder.
+                If e.Control Then LoadGPXdir()
         End Select
     End Sub
 
