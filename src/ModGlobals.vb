@@ -249,13 +249,14 @@ Public Module ModGlobals
                     ElseIf k.ToLower.StartsWith("edvorgabenabschnitt") AndAlso IsNumber(k.Substring(19)) Then
                         EDVorgabenAbschnitt(CInt(k.Substring(19))) = v.Replace("|"c, Delimiter2)
                     Else
+                        ' Settings only: the demo limits and the state are no keys of this file.
                         Dim f As FieldInfo = GetType(ModGlobals).GetField(k, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
-                        If f Is Nothing OrElse f.IsLiteral Then Continue For
-                        If f.FieldType Is GetType(Color) Then
-                            f.SetValue(Nothing, ColorTranslator.FromHtml(v))
-                        Else
-                            f.SetValue(Nothing, Convert.ChangeType(v, f.FieldType, ci))
-                        End If
+                        If f Is Nothing OrElse f.IsLiteral OrElse f.Name.StartsWith("Demo") OrElse Not (f.FieldType.IsPrimitive Or f.FieldType Is GetType(String) Or f.FieldType Is GetType(Color)) Then Continue For
+                        Try
+                            f.SetValue(Nothing, If(f.FieldType Is GetType(Color), ColorTranslator.FromHtml(v), Convert.ChangeType(v, f.FieldType, ci)))
+                        Catch ex As FormatException
+                            ErrLogWrite("Konfiguration: " & zeile)
+                        End Try
                     End If
             End Select
         Next
