@@ -65,7 +65,9 @@ Public Module Programm
         ServerGestartet = True
         For Each name As String In {"Server", "Web"}
             Dim asm As Reflection.Assembly = Reflection.Assembly.Load(name)
-            Dim t As New Thread(Sub() asm.EntryPoint.Invoke(Nothing, New Object() {New String() {}})) With {.IsBackground = True}
+            ' The https services answer where .ci/run made the certificates (stubs/web/zertifikat.sh).
+            Dim args() As String = If(name = "Web" And IO.File.Exists("zert/web.pfx"), {"--cert", "zert/web.pfx"}, {})
+            Dim t As New Thread(Sub() asm.EntryPoint.Invoke(Nothing, New Object() {args})) With {.IsBackground = True}
             t.Start()
         Next
         Thread.Sleep(500)

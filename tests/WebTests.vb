@@ -1,0 +1,38 @@
+''' <summary>Web services through the program's proxy setting (the web stand-in): distance and weather for the incident.</summary>
+Public Class WebTests
+    <Fact>
+    Public Sub EntfernungUndWetterKommenInDenEinsatz()
+        Karte()
+        Dim d As FrmEDoku = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmEDoku)
+        Ui(Sub() d.Show())
+        Assert.True(Warte(Function() d.lblClientStatus.Text.StartsWith("Online ")))
+        ' A new incident: the server's list row gives this client write permission.
+        Ui(Sub()
+               d.EinsatzDokuDatenLoeschen()
+               EDAkt.Aktiv = 1
+               EDAkt.EID = Now.ToString("yyyyMMddHHmmssfff") & EigeneID
+               EDAkt.Ort = "Musterstadt" : EDAkt.Strasse = "Schulstrasse" : EDAkt.ZeitBeginn = Now
+               EDAkt.ZielN = 50.206 : EDAkt.ZielE = 9.187
+               d.EinsatzNeuAnlegen()
+           End Sub)
+        Try
+            Assert.True(Warte(Function() EListe(EListeNr(EDAkt.EID)) IsNot Nothing AndAlso EListe(EListeNr(EDAkt.EID)).Berechtigung = 2))
+            Ui(Sub()
+                   ' https: the directions reply gives the distance from the station in km.
+                   d.btnGetEntfernung.PerformClick()
+                   ' The weather button sits on its own tab, which must be showing to be clicked.
+                   Dim c As Control = d.btnGetWeather
+                   Do Until TypeOf c Is TabPage : c = c.Parent : Loop
+                   CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+                   d.btnGetWeather.PerformClick()
+               End Sub)
+            Assert.True(Ui(Function() Val(EDAkt.Entfernung.Replace(",", ".")) > 0))
+            Assert.True(Warte(Function() EDAkt.Wetter.Contains("°C") And d.txtWetter.Text = EDAkt.Wetter))
+        Finally
+            Ui(Sub()
+                   d.EinsatzDokuDatenLoeschen()
+                   d.EinsatzDokuFelderAktiv(False)
+               End Sub)
+        End Try
+    End Sub
+End Class
