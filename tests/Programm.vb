@@ -73,6 +73,15 @@ Public Module Programm
         Thread.Sleep(500)
     End Sub
 
+    ''' <summary>Closes the open incident and the command-post window, so the next test starts without one.</summary>
+    Public Sub EinsatzSchliessen()
+        Ui(Sub()
+               Global.MITARO.My.MyProject.Forms.FrmTEL_MDI.Hide()
+               Global.MITARO.My.MyProject.Forms.FrmEDoku.EinsatzDokuDatenLoeschen()
+               Global.MITARO.My.MyProject.Forms.FrmEDoku.EinsatzDokuFelderAktiv(False)
+           End Sub)
+    End Sub
+
     ''' <summary>The map window, started once through its Load, with the stand-ins running.</summary>
     Public Function Karte() As Form1
         ServerStarten()

@@ -3,11 +3,28 @@ Imports System.Threading
 
 ''' <summary>The command-post windows (TEL): master incident EDAkt with sub-incidents (licence gate stays closed).</summary>
 Public Class TELTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        EinsatzSchliessen()
+    End Sub
+
     Private Shared Gesehen As New List(Of String)
 
-    ''' <summary>Opens a documentation incident as FrmNeuerEinsatz does, marks it as TEL incident, shows the TEL window.
-    ''' A second client logged in at the documentation server records every data line the server passes on.</summary>
+    ''' <summary>The documentation incident, marked as TEL incident (state the checkbox sets), with one unit, in the TEL window.</summary>
     Private Shared Function Master() As FrmTEL_Master
+        EinsatzOeffnen()
+        Ui(Sub()
+               EDAkt.IsTELEinsatz = 5
+               SetzeEinhStatusEDakt(Fzg(0).Funkrufname, 2)
+               Global.MITARO.My.MyProject.Forms.FrmTEL_MDI.Show()
+           End Sub)
+        Return Ui(Function() Global.MITARO.My.MyProject.Forms.FrmTEL_Master)
+    End Function
+
+    ''' <summary>Opens a documentation incident (EDAkt) once, as FrmNeuerEinsatz does. A second client logged in at
+    ''' the documentation server records every data line the server passes on.</summary>
+    Friend Shared Function EinsatzOeffnen() As FrmEDoku
         Karte()
         Dim ed = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmEDoku)
         Ui(Sub() ed.Show())
@@ -23,11 +40,8 @@ Public Class TELTests
                    EDAkt.StichwortText = "Unwetter"
                    ed.EinsatzNeuAnlegen()
                End If
-               EDAkt.IsTELEinsatz = 5
-               SetzeEinhStatusEDakt(Fzg(0).Funkrufname, 2)
-               Global.MITARO.My.MyProject.Forms.FrmTEL_MDI.Show()
            End Sub)
-        Return Ui(Function() Global.MITARO.My.MyProject.Forms.FrmTEL_Master)
+        Return ed
     End Function
 
     Private Shared Sub Mithoeren()
@@ -51,7 +65,7 @@ Public Class TELTests
     End Sub
 
     ''' <summary>True once the server passed on a line of this type for this EID whose text contains Teil.</summary>
-    Private Shared Function ServerSah(EID As String, Typ As Integer, Teil As String) As Boolean
+    Friend Shared Function ServerSah(EID As String, Typ As Integer, Teil As String) As Boolean
         Return Warte(Function()
                          SyncLock Gesehen
                              Return Gesehen.Any(Function(z) z.StartsWith(EID & Delimiter) AndAlso z.Split(Delimiter)(3) = Typ.ToString AndAlso z.Contains(Teil))
@@ -98,5 +112,46 @@ Public Class TELTests
                GetType(FrmTEL_Master).GetMethod("TelEinsaetzeSenden", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, Nothing)
            End Sub)
         Assert.True(Warte(Function() Not m.lvwEListe.Items.Cast(Of ListViewItem).Any(Function(i) i.Tag = EID)))
+    End Sub
+
+    <Fact>
+    Public Sub EinheitAufUntereinsatzDisponieren()
+        Dim m As FrmTEL_Master = Master()
+        Dim EID As String = Ui(Function() NeuerUntereinsatz("Keller voll").Tag.ToString)
+        Dim Ruf As String = Ui(Function() Fzg(0).Funkrufname)
+        Assert.True(Warte(Function() m.lvwEinheiten.Items.ContainsKey(Ruf)))
+        ' Unit menu of the master list: "disponiert" for the new sub-incident.
+        Ui(Sub()
+               m.lvwEinheiten.SelectedItems.Clear()
+               m.lvwEinheiten.Items(Ruf).Selected = True
+               m.mnuFzg.Tag = Ruf
+               m.mnuFzg.Show(m.lvwEinheiten, New Point(5, 5))
+               m.mnuFzgDisponiert.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Tag = EID).PerformClick()
+               m.mnuFzg.Close()
+           End Sub)
+        Assert.Equal(11, Ui(Function() StatusAktuell(EinsatzColl(EID), Ruf)))
+        Assert.True(ServerSah(EID, 42, Ruf))
+    End Sub
+
+    <Fact>
+    Public Sub MasterAdresseStichwortUndMeldung()
+        Dim m As FrmTEL_Master = Master()
+        Dim EID As String = Ui(Function() EDAkt.EID)
+        Ui(Sub()
+               ' Unlock the master data (Options menu), then edit as a user tabbing through.
+               Dim mdi = Global.MITARO.My.MyProject.Forms.FrmTEL_MDI
+               If mdi.mniTELEinsatzdatenSperren.Checked Then mdi.mniTELEinsatzdatenSperren.PerformClick()
+               m.Activate()
+               m.cmbOrt.Focus()
+               m.cmbOrt.Text = "Beispieldorf"
+               m.cmbStichwort.Focus()
+               m.cmbStichwort.Text = "Sturm"
+               m.cmbInfo.Focus()
+           End Sub)
+        Assert.True(ServerSah(EID, 11, "Beispieldorf"))
+        Assert.True(ServerSah(EID, 15, "Sturm"))
+        Ui(Sub() m.btnMeldungEdit.PerformClick())
+        Assert.True(Ui(Function() Global.MITARO.My.MyProject.Forms.FrmTEL_Meldung.Visible AndAlso Global.MITARO.My.MyProject.Forms.FrmTEL_Meldung.cmbEinsatz.Text = "TEL-Einsatz"))
+        Ui(Sub() Global.MITARO.My.MyProject.Forms.FrmTEL_Meldung.Hide())
     End Sub
 End Class

@@ -1,0 +1,51 @@
+''' <summary>Smaller windows: coordinates and address search, phone book.</summary>
+Public Class FensterTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        EinsatzSchliessen()
+    End Sub
+
+    <Fact>
+    Public Sub GeoUmrechnenSuchenZielSetzen()
+        Karte()
+        Dim g = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmGeo)
+        Ui(Sub()
+               g.Show()
+               g.SetzeDEC(50.2, 9.185)
+           End Sub)
+        ' 50.2 N = 50° 12' 0'', 9.185 E = 9° 11' 6''; UTM/MGRS zone 32U.
+        Assert.Equal("50 12 0 9 11 6", Ui(Function() String.Join(" ", g.txtSGMSNg.Text, g.txtSGMSNm.Text, g.txtSGMSNs.Text, g.txtSGMSEg.Text, g.txtSGMSEm.Text, g.txtSGMSEs.Text)))
+        Assert.Equal("32U", Ui(Function() g.txtSUTMZ.Text))
+        ' Address search (Nominatim through the proxy) lists the street; set target takes its position.
+        Ui(Sub()
+               g.txtAdresse.Text = "Schulstraße Musterstadt"
+               g.btnGeoCodeOSM.PerformClick()
+           End Sub)
+        Assert.Contains("Schulstraße", Ui(Function() g.lvwResults.Items(0).SubItems(1).Text))
+        Ui(Sub() g.btnSetzeZiel.PerformClick())
+        Assert.Equal(50.2, Ui(Function() EinsatzAkt.ZielN), 1)
+        Assert.Equal(9.17, Ui(Function() EinsatzAkt.ZielE), 1)
+        Ui(Sub() g.Hide())
+    End Sub
+
+    <Fact>
+    Public Sub TelefonbuchFuelltEigentuemer()
+        Dim ed = TELTests.EinsatzOeffnen()
+        Dim t = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmEDokuTelefon)
+        Ui(Sub()
+               t.EinsatzIDTelefon = EDAkt.EID
+               t.Show()
+               t.txtName.Text = "Mustermann"
+               t.txtOrt.Text = "Musterstadt"
+               t.txtStrasse.Text = ""
+               t.txtNr.Text = ""
+               t.btnSuche.PerformClick()
+               t.lstErgebnis.SelectedIndex = 0
+               t.btnEigent.PerformClick()
+           End Sub)
+        Assert.Contains("Max Mustermann, Hauptstraße 12, Musterstadt", Ui(Function() ed.txtEigentümer.Text))
+        Assert.True(TELTests.ServerSah(Ui(Function() EDAkt.EID), 22, "Mustermann"))
+        Ui(Sub() t.Close())
+    End Sub
+End Class
