@@ -34,6 +34,22 @@ Partial Public Class Form1
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
         StartTime = Now
         KonfigurationLaden()
+        ' The configured servers are the start values that the login window restores.
+        StartServer1Adr = Server1Adr : StartServer1Port = Server1Port : StartServer2Adr = Server2Adr : StartServer2Port = Server2Port
+        StartServerKey = AAFServerKey
+        EDStartServer1Adr = EDServer1Adr : EDStartServer1Port = EDServer1Port : EDStartServer2Adr = EDServer2Adr : EDStartServer2Port = EDServer2Port
+        EDStartUserName = EDUserName : EDStartPasswort = EDPasswort : EDStartServerKey = edServerKey
+        ' Servers saved in the login window ("use settings") win over the configuration file.
+        If My.Settings.SrvUseSettings Then
+            Server1Adr = My.Settings.Server1Adr : Server1Port = My.Settings.Server1Port
+            Server2Adr = My.Settings.Server2Adr : Server2Port = My.Settings.Server2Port
+            AAFServerKey = My.Settings.AAFServerKey
+        End If
+        If My.Settings.edSrvUseSettings Then
+            EDServer1Adr = My.Settings.edServer1Adr : EDServer1Port = My.Settings.edServer1Port
+            EDServer2Adr = My.Settings.edServer2Adr : EDServer2Port = My.Settings.edServer2Port
+            EDUserName = My.Settings.edUsername : EDPasswort = My.Settings.edPasswort : edServerKey = My.Settings.edServerKey
+        End If
 
         PictureBox1.Size = New Size((TileMax.X + 1) * 256, (TileMax.Y + 1) * 256)
         ImageDir = My.Computer.FileSystem.CurrentDirectory & "\Cache\"

@@ -48,4 +48,31 @@ Public Class FensterTests
         Assert.True(TELTests.ServerSah(Ui(Function() EDAkt.EID), 22, "Mustermann"))
         Ui(Sub() t.Close())
     End Sub
+    <Fact>
+    Public Sub AnmeldungSpeichernStartwerteVerbinden()
+        Dim ed As FrmEDoku = TELTests.EinsatzOeffnen()
+        Dim l As FrmLogin = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmLogin)
+        Try
+            ' Another user: the documentation link is dropped and logs in again with it.
+            Ui(Sub()
+                   l.Show()
+                   l.chkEdSpeichern.Checked = False
+                   l.txtEdUser.Text = "einsatz1" : l.txtEdPasswort.Text = "geheim1"
+                   l.btnSpeichern.PerformClick()
+               End Sub)
+            Assert.Equal("einsatz1", EDUserName)
+            Assert.Equal(0, Ui(Function() EDAkt.Aktiv))
+            Assert.True(Warte(Function() ed.cl.IsConnected And ed.lblClientStatus.Text.StartsWith("Online")))
+            ' The start values come from the configuration file.
+            Ui(Sub()
+                   l.btnEdStarteinstellungen.PerformClick()
+                   Assert.Equal("127.0.0.1:12001", l.cmbEdServer1.Text)
+                   Assert.Equal("test", l.txtEdUser.Text)
+                   l.btnSpeichern.PerformClick()
+               End Sub)
+            Assert.Equal("test", EDUserName)
+        Finally
+            Ui(Sub() l.Hide())
+        End Try
+    End Sub
 End Class
