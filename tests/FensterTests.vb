@@ -75,4 +75,22 @@ Public Class FensterTests
             Ui(Sub() l.Hide())
         End Try
     End Sub
+    <Fact>
+    Public Sub SchnelltastenOeffnenDieFenster()
+        TELTests.EinsatzOeffnen()
+        Dim q As FrmQuickButton = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmQuickButton)
+        Dim fenster() As Form = Ui(Function() New Form() {Global.MITARO.My.MyProject.Forms.FrmEDokuLage, Global.MITARO.My.MyProject.Forms.FrmEDokuPersonal, Global.MITARO.My.MyProject.Forms.FrmEDokuPatienten, Global.MITARO.My.MyProject.Forms.FrmEDokuEinheiten})
+        Try
+            Ui(Sub()
+                   q.Show()
+                   q.btnLage.PerformClick() : q.btnPersonal.PerformClick() : q.btnPatienten.PerformClick() : q.btnEinheiten.PerformClick()
+               End Sub)
+            Assert.True(Ui(Function() fenster.All(Function(f) f.Visible)))
+        Finally
+            Ui(Sub()
+                   For Each f As Form In fenster : f.Hide() : Next
+                   q.btnClose.PerformClick()
+               End Sub)
+        End Try
+    End Sub
 End Class
