@@ -2,6 +2,16 @@ Imports System.Reflection
 
 ''' <summary>The incident documentation: FrmEDoku and its windows, logged in to the server stand-in (port 12001).</summary>
 Public Class DokuTests
+    Implements IDisposable
+
+    ''' <summary>After each test no incident is open, as before it (the map's other tests draw without one).</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui(Sub()
+               D.EinsatzDokuDatenLoeschen()
+               D.EinsatzDokuFelderAktiv(False)
+           End Sub)
+    End Sub
+
     Private Shared ReadOnly Property D As FrmEDoku
         Get
             Return Global.MITARO.My.MyProject.Forms.FrmEDoku
@@ -57,7 +67,7 @@ Public Class DokuTests
                D.btnEinsaetze.PerformClick()
                Global.MITARO.My.MyProject.Forms.FrmEDokuEListe.btnEinsatzNeu.PerformClick()
            End Sub)
-        Ui(Sub()
+        Dim z As String = Ui(Function()
                Assert.True(n.Visible)
                Assert.Contains("Nachbardorf", n.cmbOrt.Items.Cast(Of String))
                Assert.Contains("B1 Kleinbrand", n.cmbStichwort.Items.Cast(Of String))
@@ -74,12 +84,14 @@ Public Class DokuTests
                Assert.Equal("Schulstrasse", EinsatzAkt.Strasse)
                Assert.Equal("Musterstadt", EDAkt.Ort)
                Assert.Equal("Schulstrasse", D.cmbStrasse.Text)
-           End Sub)
+               Return Zeile(15)
+           End Function)
         Dim eid As String = Ui(Function() EDAkt.EID)
-        Quittiert(Ui(Function() Zeile(15)), "B1 Kleinbrand")
+        Quittiert(z, "B1 Kleinbrand")
         ' The server lists the new incident (type 3) in the incident list.
         Assert.True(Warte(Function() EListe.Any(Function(e) e IsNot Nothing AndAlso e.EID = eid AndAlso e.Strasse = "Schulstrasse")))
     End Sub
+
     <Fact>
     Public Sub EinsatzAusListeOeffnenFilternSortieren()
         Dim eid As String = Einsatz("Nachbardorf")
@@ -229,12 +241,114 @@ Public Class DokuTests
                          ab.txtLeiter1.Text = "Meier"
                          ab.btnOkay.PerformClick()
                          Assert.StartsWith("Nord" & Delimiter2, EDAkt.Abschnitte(1))
-                         Assert.Contains("Nord", D.cmbMeldungAbschnitt.Items.Cast(Of Object).Select(Function(x) x.ToString))
+                         Assert.Contains("1: Nord", D.cmbMeldungAbschnitt.Items.Cast(Of Object).Select(Function(x) x.ToString))
                          Return Zeile(31)
                      End Function), "Meier")
         Ui(Sub()
                p.Close()
                a.Close()
            End Sub)
+    End Sub
+    <Fact>
+    Public Sub ExportUndImport()
+        Dim eid As String = Einsatz("Nachbardorf")
+        Quittiert(Ui(Function()
+                         D.MeldungAdd("", "Info", "ELW", "Leitstelle", "", "Exporttest")
+                         Return Zeile(51)
+                     End Function), "Exporttest")
+        Dim f As String = IO.Path.Combine(IO.Path.GetTempPath, "doku_export.mitaro")
+        Ui(Sub()
+               Dim x As FrmEDokuEinsExport = Global.MITARO.My.MyProject.Forms.FrmEDokuEinsExport
+               x.Show()
+               x.chk11.Checked = False
+               Rufe(x, "EinsatzExport", f)
+               x.Close()
+               For Each a In {"XML", "JSON"}
+                   Rufe(D, "EinsatzExport" & a, f & "." & a)
+               Next
+               Rufe(D, "MeldungenExportCSV", f & ".csv")
+           End Sub)
+        Dim z() As String = IO.File.ReadAllLines(f, Text.Encoding.Default)
+        Assert.Contains(z, Function(l) l.StartsWith(eid & Delimiter) And l.EndsWith("Exporttest" & Delimiter2))
+        Assert.DoesNotContain(z, Function(l) l.Split(Delimiter)(3) = "11")
+        For Each a In {".XML", ".JSON", ".csv"}
+            Assert.Contains("Exporttest", IO.File.ReadAllText(f & a))
+            IO.File.Delete(f & a)
+        Next
+        ' Template (1): a new incident from the file; add (2): the file's records go into the open incident.
+        Assert.True(Ui(Function() D.EinsatzImport(f, 1, Now)) > 0)
+        Assert.True(Warte(Function() EinsatzColl.Cast(Of EDokuClass).Any(Function(e) e.EID <> eid And e.Meldungen.Any(Function(m) m IsNot Nothing AndAlso m.Contains("Exporttest")))))
+        Einsatz("Musterstadt")
+        Assert.True(Ui(Function() D.EinsatzImport(f, 2, Now)) > 0)
+        Assert.True(Warte(Function() D.lvwMeldungen.Items.Cast(Of ListViewItem).Any(Function(i) i.SubItems(5).Text = "Exporttest")))
+    End Sub
+
+    <Fact>
+    Public Sub MailUndZweiterClient()
+        Dim eid As String = Einsatz("Musterstadt")
+        ' A second client (user einsatz1) gets what this one sends and its own lines reach this one.
+        Dim c As New TCPClientAHK
+        Dim empfangen As New Text.StringBuilder
+        AddHandler c.ReceivedData, Sub(t)
+                                       SyncLock empfangen
+                                           empfangen.Append(t)
+                                       End SyncLock
+                                   End Sub
+        c.Connect(EDServer1Adr, EDServer1Port)
+        c.SendData(Encrypt(Delimiter & Now.ToString("dd.MM.yy HH:mm:ss") & Delimiter & "ZWEI" & Delimiter & "4" & Delimiter & "+" & Delimiter & "einsatz1" & Delimiter2 & "geheim1" & Delimiter2 & "Zwei" & Delimiter2 & "0", edServerKey) & vbCrLf)
+        Assert.True(Warte(Function() empfangen.ToString.Contains("MAIL0")))
+        Ui(Sub() D.MeldungAdd("", "Info", "ELW", "Leitstelle", "", "An alle"))
+        Assert.True(Warte(Function() empfangen.ToString.Contains("An alle")))
+        c.SendData(Encrypt(eid & Delimiter & Now.ToString("dd.MM.yy HH:mm:ss") & Delimiter & "ZWEI" & Delimiter & "51" & Delimiter & "+" & Delimiter & "Info" & Delimiter2 & Delimiter2 & "RTW" & Delimiter2 & "ELW" & Delimiter2 & "Vom Zweiten" & Delimiter2, edServerKey) & vbCrLf)
+        Assert.True(Warte(Function() D.lvwMeldungen.Items.Cast(Of ListViewItem).Any(Function(i) i.SubItems(5).Text = "Vom Zweiten")))
+        c.Disconnect()
+        ' Mail request (type 8): the server gets the incident, the options and the addresses.
+        Dim aus As New IO.StringWriter
+        Dim alt As IO.TextWriter = Console.Out
+        Console.SetOut(aus)
+        Try
+            Ui(Sub()
+                   Dim m As FrmEDokuSendeMail = Global.MITARO.My.MyProject.Forms.FrmEDokuSendeMail
+                   m.MailEID = EDAkt.EID
+                   m.Show()
+                   m.lvwEmpf.Items.Add("wehr@example.org", "wehr@example.org", 0)
+                   m.btnSenden.Enabled = True
+                   m.btnSenden.PerformClick()
+               End Sub)
+            Assert.True(Warte(Function() aus.ToString.Contains(eid & Delimiter) AndAlso aus.ToString.Contains(Delimiter & "8" & Delimiter & CInt(MailOptionen.Alle) & Delimiter & "wehr@example.org")))
+        Finally
+            Console.SetOut(alt)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub LagebildAbschnitteFahrzeugeMeldungenPatienten()
+        Einsatz("Musterstadt")
+        Dim l As FrmEDokuLage = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmEDokuLage)
+        Dim Feld = Function(n As String) GetType(FrmEDokuLage).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic)
+        Ui(Sub()
+               D.EinheitenUpdate("HLF 1" & Delimiter2 & "0/1/8" & Delimiter2 & "1: ", True)
+               D.mnuFenLage.PerformClick()
+           End Sub)
+        Assert.True(Warte(Function() l.flpFzgA1.Controls.Cast(Of Control).Any(Function(c) c.Tag.ToString = "HLF 1") And l.lblStaerkeA1.Text = "0/1/8"))
+        ' The unit's menus (as a click on its label opens them): to section 2, then status 3 with a message.
+        Quittiert(Ui(Function()
+                         Feld("FzgSelected").SetValue(l, "HLF 1")
+                         Feld("AbschnSelected").SetValue(l, l.flpFzgA2.Tag)
+                         l.mniFzgAbschnitt2.PerformClick()
+                         l.mniFzgStatus3.PerformClick()
+                         Return Zeile(42)
+                     End Function), "HLF 1" & Delimiter2 & "0/1/8" & Delimiter2 & "2:")
+        Assert.True(Warte(Function() l.flpFzgA2.Controls.Cast(Of Control).Any(Function(c) c.Tag.ToString = "HLF 1")))
+        Ui(Sub()
+               D.MeldungAdd("", "Info", "ELW", "Leitstelle", "1: ", "Abschnitt eins")
+               Rufe(l.lblA2Name, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+               Assert.Equal(1, l.lvwMeldungen.Items.Count)
+               Assert.StartsWith("Status 3", l.lvwMeldungen.Items(0).SubItems(5).Text)
+               Rufe(l.lblA2Name, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+               Assert.Equal(2, l.lvwMeldungen.Items.Count)
+               D.PatientenUpdate("1" & Delimiter2 & "Muster" & Delimiter2 & "" & Delimiter2 & "" & Delimiter2 & "1", True)
+           End Sub)
+        Assert.True(Warte(Function() l.lblAnzLeicht.Text = "1"))
+        Ui(Sub() l.Close())
     End Sub
 End Class
