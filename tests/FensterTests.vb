@@ -93,4 +93,40 @@ Public Class FensterTests
                End Sub)
         End Try
     End Sub
+    <Fact>
+    Public Sub SdsAnFahrzeugUeberStatusserver()
+        Dim f As Form1 = Karte()
+        Assert.True(Warte(Function() f.cl.IsConnected))
+        ' A second status client hears what the server relays (an SDS comes back as SDSIN).
+        Dim Gehoert As New Text.StringBuilder, Zweiter As New TCPClientAHK
+        AddHandler Zweiter.ReceivedData, Sub(d)
+                                             SyncLock Gehoert
+                                                 Gehoert.Append(d)
+                                             End SyncLock
+                                         End Sub
+        Zweiter.Connect("127.0.0.1", 12000)
+        Dim s As FrmSDS = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmSDS)
+        Try
+            Ui(Sub()
+                   ' A TETRA device in mode 0, as the TETRAcontrol link reports it.
+                   TCdev.Add(New TETRAgeraetClass With {.Idx = 2, .Mode = 0})
+                   s.Show()
+                   s.cmbSDSEmpf.SelectedItem = "Florian Musterstadt 1/19-1"
+                   Assert.Equal("2345678", s.lblISSI.Text)
+                   s.txtSDStext.Text = "Bitte melden"
+                   s.btnSenden.PerformClick()
+               End Sub)
+            Assert.True(Warte(Function()
+                                  SyncLock Gehoert
+                                      Return Gehoert.ToString.Contains(":TC:" & Delimiter & "SDSIN" & Delimiter & "0" & Delimiter & "2345678" & Delimiter & "Bitte melden")
+                                  End SyncLock
+                              End Function))
+        Finally
+            Zweiter.Disconnect()
+            Ui(Sub()
+                   TCdev.Clear()
+                   s.Hide()
+               End Sub)
+        End Try
+    End Sub
 End Class
