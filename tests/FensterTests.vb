@@ -129,4 +129,32 @@ Public Class FensterTests
                End Sub)
         End Try
     End Sub
+    <Fact>
+    Public Sub KreisZeichnenUndSpeichern()
+        TELTests.EinsatzOeffnen()
+        Dim f As Form1 = Karte()
+        Dim z As FrmZeichnen = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmZeichnen)
+        Dim maus As Action(Of String, Point) = Sub(m, p)
+                                                   ' The map reads the real cursor position, so it is moved first.
+                                                   Cursor.Position = f.PictureBox1.PointToScreen(p)
+                                                   GetType(Control).GetMethod(m, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+                                               End Sub
+        Try
+            Ui(Sub()
+                   z.Show()
+                   z.btnKreis.PerformClick()
+                   Dim m As Point = f.PictureBox1.PointToClient(f.Panel1.PointToScreen(New Point(f.Panel1.Width \ 2, f.Panel1.Height \ 2)))
+                   maus("OnMouseDown", m)
+                   maus("OnMouseMove", m + New Size(60, 0))
+                   maus("OnMouseUp", m + New Size(60, 0))
+                   Assert.StartsWith("Kreis", z.txtDaten.Text)
+                   z.btnSpeichern.PerformClick()
+               End Sub)
+            ' The circle goes out as type 66 and comes back from the server into the list.
+            Assert.True(TELTests.ServerSah(Ui(Function() EDAkt.EID), 66, ""))
+            Assert.True(Warte(Function() edZeichnenColl.Any(Function(o) o.Typ = 1)))
+        Finally
+            Ui(Sub() z.Hide())
+        End Try
+    End Sub
 End Class
