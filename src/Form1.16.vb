@@ -13,6 +13,14 @@ Partial Public Class Form1
     'InternetIO
 
     Private Sub ZoomOut(Optional ByVal DoNotCenter As Boolean = False)
+        ZoomWechseln(-1, DoNotCenter)
+    End Sub
+
+    ''' <summary>
+    ''' One zoom level out (-1) or in (+1), within the map source's range; the tiles are reloaded
+    ''' and the map centred again on CenterPos unless DoNotCenter.
+    ''' </summary>
+    Private Sub ZoomWechseln(Schritt As Integer, DoNotCenter As Boolean)
         ' Both zoom buttons stay disabled while tiles reload. The state saved here is put back at
         ' the end.
         Dim SaveZoomOut As Boolean = btnZoomP.Enabled
@@ -22,13 +30,14 @@ Partial Public Class Form1
         Try
             HideObjekte()
             PictureBox1.Refresh()
-            Zoom -= 1
+            Zoom += Schritt
             ' Timers are off, so DoEvents below cannot start a tick that works on the half-reset
             ' grid.
             Timer1.Enabled = False
             TimerUpdate.Enabled = False
 
             If Zoom < MapSource(MapSourceNum).ZoomMin Then Zoom = MapSource(MapSourceNum).ZoomMin
+            If Zoom > MapSource(MapSourceNum).ZoomMax Then Zoom = MapSource(MapSourceNum).ZoomMax
             If Zoom = MapSource(MapSourceNum).ZoomMin Then
                 btnZoomM.Enabled = False
             Else

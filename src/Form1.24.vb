@@ -13,73 +13,15 @@ Partial Public Class Form1
 
     'Zoom
 
-    ''' <summary>
-    ''' Mirror of ZoomOut: one level in, at most to the source's ZoomMax, centred again on CenterPos
-    ''' unless DoNotCenter.
-    ''' </summary>
+    ''' <summary>One level in, at most to the source's ZoomMax (see ZoomWechseln).</summary>
     Private Sub ZoomIn(Optional ByVal DoNotCenter As Boolean = False)
         If Me.InvokeRequired Then
             Me.Invoke(New ZoomInDelegate(AddressOf ZoomIn), New Object() {DoNotCenter})
             Exit Sub
         End If
-        Dim SaveZoomOut As Boolean = btnZoomP.Enabled
-        Dim SaveZoomIn As Boolean = btnZoomM.Enabled
-        Dim LastLat As Single = CenterPos.Y
-        Dim LastLon As Single = CenterPos.X
-        Try
-            HideObjekte()
-            PictureBox1.Refresh()
-            Zoom += 1
-            Timer1.Enabled = False
-            TimerUpdate.Enabled = False
-
-            If Zoom > MapSource(MapSourceNum).ZoomMax Then Zoom = MapSource(MapSourceNum).ZoomMax
-            btnZoomM.Enabled = False
-            btnZoomP.Enabled = False
-
-            lblZoom.Text = Zoom.ToString
-
-            ' Same Web Mercator arithmetic as ZoomOut: the grid starts four tiles left of and
-            ' above the tile holding the saved centre.
-            Dim sinLatitude As Double = Math.Sin(LastLat * Math.PI / 180)
-            Dim pixelX As Single = ((LastLon + 180) / 360) * 256 * Math.Pow(2, Zoom)
-            Dim pixelY As Single = (0.5 - Math.Log((1 + sinLatitude) / (1 - sinLatitude)) / (4 * Math.PI)) * 256 * Math.Pow(2, Zoom)
-            Dim NewX As Integer = Math.Floor(pixelX / 256) - 4
-            Dim NewY As Integer = Math.Floor(pixelY / 256) - 4
-            My.Application.DoEvents()
-
-            For ix As Integer = 0 To UBound(Pic, 1)
-                For iy As Integer = 0 To UBound(Pic, 2)
-                    Pic(ix, iy) = My.Resources.LeerKachel
-                    Pic(ix, iy).Tag = ix.ToString & "/" & iy.ToString
-                    Ovl(0, ix, iy) = My.Resources.LeerKachel
-                    Ovl(0, ix, iy).Tag = ix.ToString & "/" & iy.ToString
-                    Ovl(1, ix, iy) = My.Resources.LeerKachel
-                    Ovl(1, ix, iy).Tag = ix.ToString & "/" & iy.ToString
-                    Ovl(2, ix, iy) = My.Resources.LeerKachel
-                    Ovl(2, ix, iy).Tag = ix.ToString & "/" & iy.ToString
-                Next iy
-            Next ix
-
-            SetTiles(NewX, NewY, True)
-        Catch ex As Exception
-        End Try
-        IconZoomScaleAdjust()
-        If Not DoNotCenter Then SetCenterLatLon(LastLat, LastLon)
-        PictureBox1.Visible = True
-        PictureBoxX.Visible = False
-
-        SetzeKontextMenuKarte()
-        PbRefresh()
-        UpdateScale()
-
-        btnZoomM.Enabled = SaveZoomIn
-        btnZoomP.Enabled = SaveZoomOut
+        ZoomWechseln(1, DoNotCenter)
         ' At the source's maximum the plus button goes off; ZoomButtonsEnable switches it on again.
         If Zoom >= MapSource(MapSourceNum).ZoomMax Then btnZoomP.Enabled = False
-        Timer1.Enabled = True
-        TimerUpdate.Enabled = True
-        Timer1.Interval = 1000
     End Sub
 
     Private Sub btnZoomP_Click(sender As Object, e As EventArgs) Handles btnZoomP.Click
