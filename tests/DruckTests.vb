@@ -8,16 +8,9 @@ Public Class DruckTests
 
     <Fact>
     Public Sub EinsatzberichtAufPdfDrucker()
-        Karte()
+        TELTests.EinsatzOeffnen()
         Dim ordner As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim start As Date = Now.AddSeconds(-1)
-        Ui(Sub()
-               Global.MITARO.My.MyProject.Forms.FrmEDoku.Show()
-               Global.MITARO.My.MyProject.Forms.FrmEDoku.EinsatzDokuDatenLoeschen()
-               EDAkt.Aktiv = 1
-               EDAkt.EID = Now.ToString("yyyyMMddHHmmssfff") & EigeneID
-               EDAkt.Ort = "Musterstadt" : EDAkt.StichwortText = "B1 Kleinbrand" : EDAkt.ZeitBeginn = Now
-           End Sub)
         ' The report window and the print dialog are modal: the test works inside their loops.
         UiOhneWarten(Sub() Global.MITARO.My.MyProject.Forms.FrmEDoku.btnDrucken.PerformClick())
         Assert.True(Warte(Function() Offen(Of FrmEDokuDrucken)() IsNot Nothing AndAlso Offen(Of FrmEDokuDrucken).Visible))
@@ -27,8 +20,6 @@ Public Class DruckTests
         Ui(Sub() dialog().AcceptButton.PerformClick())
         Assert.True(Warte(Function() Offen(Of FrmEDokuDrucken)() Is Nothing))
         Assert.True(Warte(Function() Directory.Exists(ordner) AndAlso Directory.GetFiles(ordner, "*.pdf").Any(Function(p) File.GetLastWriteTime(p) > start), 30))
-        Ui(Sub()
-               Global.MITARO.My.MyProject.Forms.FrmEDoku.EinsatzDokuDatenLoeschen()
-           End Sub)
+        EinsatzSchliessen()
     End Sub
 End Class

@@ -2,18 +2,11 @@
 Public Class WebTests
     <Fact>
     Public Sub EntfernungUndWetterKommenInDenEinsatz()
-        Karte()
-        Dim d As FrmEDoku = Ui(Function() Global.MITARO.My.MyProject.Forms.FrmEDoku)
-        Ui(Sub() d.Show())
-        Assert.True(Warte(Function() d.lblClientStatus.Text.StartsWith("Online ")))
-        ' A new incident: the server's list row gives this client write permission.
+        ' An incident from the documentation server: its list row gives this client write permission.
+        Dim d As FrmEDoku = TELTests.EinsatzOeffnen()
         Ui(Sub()
-               d.EinsatzDokuDatenLoeschen()
-               EDAkt.Aktiv = 1
-               EDAkt.EID = Now.ToString("yyyyMMddHHmmssfff") & EigeneID
-               EDAkt.Ort = "Musterstadt" : EDAkt.Strasse = "Schulstrasse" : EDAkt.ZeitBeginn = Now
+               EDAkt.Strasse = "Schulstrasse"
                EDAkt.ZielN = 50.206 : EDAkt.ZielE = 9.187
-               d.EinsatzNeuAnlegen()
            End Sub)
         Try
             Assert.True(Warte(Function() EListe(EListeNr(EDAkt.EID)) IsNot Nothing AndAlso EListe(EListeNr(EDAkt.EID)).Berechtigung = 2))
@@ -29,10 +22,7 @@ Public Class WebTests
             Assert.True(Ui(Function() Val(EDAkt.Entfernung.Replace(",", ".")) > 0))
             Assert.True(Warte(Function() EDAkt.Wetter.Contains("°C") And d.txtWetter.Text = EDAkt.Wetter))
         Finally
-            Ui(Sub()
-                   d.EinsatzDokuDatenLoeschen()
-                   d.EinsatzDokuFelderAktiv(False)
-               End Sub)
+            EinsatzSchliessen()
         End Try
     End Sub
 End Class
