@@ -16,8 +16,10 @@ Public Class WebTests
                    ' The weather button sits on its own tab, which must be showing to be clicked.
                    Dim c As Control = d.btnGetWeather
                    Do Until TypeOf c Is TabPage : c = c.Parent : Loop
-                   CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+                   Dim reiter As TabControl = CType(c.Parent, TabControl), vorher As TabPage = reiter.SelectedTab
+                   reiter.SelectedTab = CType(c, TabPage)
                    d.btnGetWeather.PerformClick()
+                   reiter.SelectedTab = vorher
                End Sub)
             Assert.True(Ui(Function() Val(EDAkt.Entfernung.Replace(",", ".")) > 0))
             Assert.True(Warte(Function() EDAkt.Wetter.Contains("°C") And d.txtWetter.Text = EDAkt.Wetter))
