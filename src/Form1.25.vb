@@ -141,18 +141,27 @@ Partial Public Class Form1
         If e.KeyCode = Keys.ControlKey And Not MessenInProgress Then PictureBox1.Cursor = Cursors.Default
     End Sub
 
+    ''' <summary>The point the map last centred on while following.</summary>
+    Private FolgePos As PointF
+
     ''' <summary>Follows the own vehicle or the incident target, and redraws when objects changed.</summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         Timer1.Interval = 1000
+        Dim ziel As PointF = PointF.Empty
         If CenterFzg Then
             Dim f As FahrzeugClass = Fzg.FirstOrDefault(Function(x) x IsNot Nothing AndAlso x.FMS = EigeneKennung AndAlso x.Position.X <> 0)
             If f IsNot Nothing Then
-                CenterMapLatLon(f.Position.Y, f.Position.X, False)
+                ziel = f.Position
             ElseIf GPSInfo.Fix > 1 Then
-                CenterMapLatLon(GPSInfo.Lat, GPSInfo.Lon, False)
+                ziel = New PointF(CSng(GPSInfo.Lon), CSng(GPSInfo.Lat))
             End If
         ElseIf CenterZiel And EinsatzAkt.Aktiv = 1 And EinsatzAkt.ZielN <> 0 And EinsatzAkt.ZielE <> 0 Then
-            CenterMapLatLon(EinsatzAkt.ZielN, EinsatzAkt.ZielE, False)
+            ziel = New PointF(EinsatzAkt.ZielE, EinsatzAkt.ZielN)
+        End If
+        ' The map (tiles and objects) is set up again only when the followed point moved.
+        If Not ziel.IsEmpty And ziel <> FolgePos Then
+            FolgePos = ziel
+            CenterMapLatLon(ziel.Y, ziel.X, False)
         End If
         If RefreshRequired Then
             RefreshRequired = False
